@@ -314,4 +314,176 @@ namespace LTMMLib
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object GetSubObjectDispatch([In] int ObjType);
     }
+    /// <summary>
+    /// The root of the convert interfaces: version 2 repeats exactly these members. The library's
+    /// documentation gives no GUID for it, so it is declared without ComImport and Guid.
+    /// </summary>
+    [TypeLibType(4160)]
+    public interface IltmmConvert1
+    {
+        [DispId(5), MethodImpl(MethodImplOptions.InternalCall)]
+        bool HasDialog([In] int Dialog);
+        [DispId(6), MethodImpl(MethodImplOptions.InternalCall)]
+        void ShowDialog([In] int Dialog, [In] int hWnd);
+        [DispId(7), MethodImpl(MethodImplOptions.InternalCall)]
+        void StartConvert();
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(10)]
+        void SetNotifyWindow([In] int hWnd, [In] int Msg);
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(11)]
+        void StopConvert();
+        [DispId(0x19), MethodImpl(MethodImplOptions.InternalCall)]
+        void ResetSource();
+        [DispId(0x1a), MethodImpl(MethodImplOptions.InternalCall)]
+        void ResetTarget();
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x1c)]
+        [return: MarshalAs(UnmanagedType.IUnknown)]
+        object GetSubObject([In] int ObjType);
+        [DispId(0x1d), MethodImpl(MethodImplOptions.InternalCall)]
+        void EditGraph();
+    }
+
+    /// <summary>
+    /// Version 9 derives from version 4 and lists what version 10 repeats. Like version 1 it has no
+    /// documented GUID, so it carries no ComImport and Guid.
+    /// </summary>
+    [TypeLibType(4160)]
+    public interface IltmmConvert9 : IltmmConvert4
+    {
+        [DispId(5), MethodImpl(MethodImplOptions.InternalCall)]
+        bool HasDialog([In] int Dialog);
+        [DispId(6), MethodImpl(MethodImplOptions.InternalCall)]
+        void ShowDialog([In] int Dialog, [In] int hWnd);
+        [DispId(7), MethodImpl(MethodImplOptions.InternalCall)]
+        void StartConvert();
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(10)]
+        void SetNotifyWindow([In] int hWnd, [In] int Msg);
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(11)]
+        void StopConvert();
+        [DispId(0x19), MethodImpl(MethodImplOptions.InternalCall)]
+        void ResetSource();
+        [DispId(0x1a), MethodImpl(MethodImplOptions.InternalCall)]
+        void ResetTarget();
+        [DispId(0x1c), MethodImpl(MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.IUnknown)]
+        object GetSubObject([In] int ObjType);
+        [DispId(0x1d), MethodImpl(MethodImplOptions.InternalCall)]
+        void EditGraph();
+        [DispId(0x2b), MethodImpl(MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.IDispatch)]
+        object GetSubObjectDispatch([In] int ObjType);
+        [DispId(50), MethodImpl(MethodImplOptions.InternalCall)]
+        void SaveSettingsToStream([In, MarshalAs(UnmanagedType.IUnknown)] object TargetStream, [In] int Flags);
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x33)]
+        void SaveSettingsToFile([In, MarshalAs(UnmanagedType.BStr)] string TargetFile, [In] int Flags);
+        [DispId(0x34), MethodImpl(MethodImplOptions.InternalCall)]
+        void LoadSettingsFromStream([In, MarshalAs(UnmanagedType.IUnknown)] object sourcestream, [In] int Flags);
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x35)]
+        void LoadSettingsFromFile([In, MarshalAs(UnmanagedType.BStr)] string sourcefile, [In] int Flags);
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x36)]
+        bool CanSaveObjectSettings([In] int Flags);
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x3a)]
+        double EstimateOutputSize([In] double Duration);
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x3b)]
+        int EstimateOutputBitRate();
+        [DispId(60), MethodImpl(MethodImplOptions.InternalCall)]
+        void PauseConvert();
+        [DispId(0x3d), MethodImpl(MethodImplOptions.InternalCall)]
+        void RunConvert();
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x41)]
+        void ToggleFullScreenMode();
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x48)]
+        void SetVideoWindowPos([In] int Left, [In] int Top, [In] int Width, [In] int Height);
+        [MethodImpl(MethodImplOptions.InternalCall), DispId(0x4c)]
+        void SaveStillBitmap([In, MarshalAs(UnmanagedType.BStr)] string FileName, [In] int Format, [In] int Quality, [In] int Flags, [In] int TimeOut);
+    }
+
+    /// <summary>
+    /// How the capture control places the video in its window. The capture program also sets 2
+    /// (normal size) and 4 (half size) as plain numbers.
+    /// </summary>
+    public enum ltmmSizeMode
+    {
+        ltmmFit = 0,
+        ltmmStretchToWindow = 1
+    }
+
+    /// <summary>
+    /// One input size that the capture device offers. Selecting it makes it the capture size.
+    /// </summary>
+    public interface IltmmCaptureSize
+    {
+        bool Selected { get; set; }
+    }
+
+    /// <summary>
+    /// The input sizes of the selected video device, in the device's own order.
+    /// </summary>
+    public interface IltmmCaptureSizes
+    {
+        int Count { get; }
+        IltmmCaptureSize Item([In] int index);
+    }
+
+    /// <summary>
+    /// A video or audio processor (a filter the frames pass through). It is only handed from one
+    /// processor collection to another.
+    /// </summary>
+    public interface IltmmProcessor
+    {
+    }
+
+    /// <summary>
+    /// Both the registered processors and the selected chain. Find returns the index of the
+    /// processor with the given moniker name, or -1.
+    /// </summary>
+    public interface IltmmProcessors
+    {
+        int Find([In, MarshalAs(UnmanagedType.BStr)] string Name);
+        IltmmProcessor Item([In] int index);
+        void Add([In] IltmmProcessor Processor, [In] int index);
+        void RemoveAll();
+    }
+
+    /// <summary>
+    /// An audio or video compressor, identified by its moniker Name.
+    /// </summary>
+    public interface IltmmCompressor
+    {
+        string Name { get; }
+        string FriendlyName { get; }
+        bool Selected { get; set; }
+    }
+
+    /// <summary>
+    /// The installed compressors. Selection is the selected index, -1 for none.
+    /// </summary>
+    public interface IltmmCompressors
+    {
+        int Count { get; }
+        IltmmCompressor Item([In] int index);
+        int Selection { get; set; }
+    }
+
+    /// <summary>
+    /// A capture device: Name is its moniker (for a USB camera it holds vid_ and pid_),
+    /// FriendlyName the name it shows.
+    /// </summary>
+    public interface IltmmDevice
+    {
+        string Name { get; }
+        string FriendlyName { get; }
+        bool Selected { get; set; }
+    }
+
+    /// <summary>
+    /// The attached devices of one kind. Refresh reads the list again; Selection is the selected
+    /// index, -1 for none.
+    /// </summary>
+    public interface IltmmDevices
+    {
+        int Count { get; }
+        IltmmDevice Item([In] int index);
+        void Refresh();
+        int Selection { get; set; }
+    }
 }

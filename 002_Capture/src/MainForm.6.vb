@@ -10,8 +10,6 @@ Imports System.Runtime.InteropServices.Marshal
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Const ltmmPlay_Object_SelVideoProcessor = 512
-
 #Region " Menu -> View -> Toolbar "
 
 #End Region
