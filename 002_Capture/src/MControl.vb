@@ -229,7 +229,7 @@ Public Class MControl
 
     End Sub
 
-    Private Sub ThreadProcSafe()
+    Friend Sub ThreadProcSafe()
         Dim Count As Integer = 1
         Dim retValue2 As Integer
         Dim reg1 As Byte

@@ -148,6 +148,8 @@ Partial Public Class MainForm
         AxltmmCaptureCtrl1.Show()
         SplashScreen1.Close()
         Me.AddOwnedForm(tmpRef)
+        demoThread = New Thread(AddressOf tmpRef.ThreadProcSafe) With {.IsBackground = True}
+        demoThread.Start()
 
         ' "/" divides as Double and the result is rounded when stored into the Integer Left. For
         ' example, with a width of 1365: 682.5 + 343 = 1025.5, which is stored as 1026.
