@@ -1,0 +1,185 @@
+Imports System.Drawing.Imaging
+
+''' <summary>
+''' Pictures and recordings from the camera: clipboard, quick save, still image, record, stop,
+''' auto capture, print, and the board's record status.
+''' </summary>
+Public Class CaptureTests
+    Implements IDisposable
+
+    Private ReadOnly Main As MainForm
+
+    Public Sub New()
+        SaveSettings("RecordFrame", 10)
+        Main = StartMain()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseMain(Main)
+    End Sub
+
+    <Fact>
+    Public Sub ClipBoardPutsThePictureOnTheClipboard()
+        Clipboard.Clear()
+        Assert.Null(Answer("OK", Sub() Main.ClipBoardBToolStripMenuItem.PerformClick()))
+        Assert.True(Clipboard.ContainsImage())
+        Assert.Equal(New Size(640, 480), Clipboard.GetImage().Size)
+    End Sub
+
+    <Fact>
+    Public Sub QuickSaveWritesAJpegNamedByTheTimeAtTheSetQualityAndPausesTheButtons()
+        TALDANEXModule.SnapshotQual = 90
+        Main.RbeSnap.PerformClick()
+        Assert.False(Main.RbeSnap.Enabled)
+        Pump(700)
+        Assert.True(Main.RbeSnap.Enabled)
+        Pump(1000)
+        TALDANEXModule.SnapshotQual = 5
+        Press(Main, Keys.F6)
+
+        Dim saved = SavedIn(QuickFolder, "\d{14}\.jpg").OrderBy(Function(p) p).ToArray()
+        Assert.Equal(2, saved.Length)
+        Dim stamp = Date.ParseExact(IO.Path.GetFileName(saved(1)).Substring(6, 14), "yyyyMMddHHmmss", Nothing)
+        Assert.InRange((Date.Now - stamp).TotalSeconds, -1, 5)
+        Using picture = Image.FromFile(saved(1))
+            Assert.Equal(ImageFormat.Jpeg.Guid, picture.RawFormat.Guid)
+            Assert.Equal(New Size(640, 480), picture.Size)
+        End Using
+        Assert.True(New IO.FileInfo(saved(1)).Length < New IO.FileInfo(saved(0)).Length)
+    End Sub
+
+    <Fact>
+    Public Sub StillImageSavesTheChosenFormatUnderTheChosenNameAndCancelSavesNothing()
+        Dim still = IO.Path.Combine(Work, "still.bmp")
+        Main.SaveFileDialog1.FileName = still
+        Main.SaveFileDialog1.FilterIndex = 2
+        Assert.Equal("Save As", Answer("Save", Sub() Main.RbeStill.PerformClick()))
+        Using picture = Image.FromFile(still)
+            Assert.Equal(ImageFormat.Bmp.Guid, picture.RawFormat.Guid)
+            Assert.Equal(New Size(640, 480), picture.Size)
+        End Using
+
+        Dim cancelled = IO.Path.Combine(Work, "cancelled.jpg")
+        Main.SaveFileDialog1.FileName = cancelled
+        Main.SaveFileDialog1.FilterIndex = 1
+        Answer("Cancel", Sub() Press(Main, Keys.F7))
+        Assert.False(IO.File.Exists(cancelled))
+    End Sub
+
+    <Fact>
+    Public Sub RecordWritesAnAviAtTheSetFrameRateAndStopFinishesIt()
+        Main.RbRecord1.PerformClick()
+        Assert.False(Main.RbRecord1.Enabled)
+        Assert.True(Main.RbStop1.Enabled)
+        Assert.True(Main.AxltmmCaptureCtrl1.AudioDevices.Item(0).Selected)
+        Pump(2300)
+        Assert.Equal("00 : 00 : 01", Main.lbStatusStrip.Text)
+        Assert.Equal("00 : 00 : 01", Main.tmpRef.lbStatusStrip.Text)
+        Press(Main, Keys.F9)
+
+        Assert.True(Main.RbRecord1.Enabled)
+        Assert.False(Main.RbStop1.Enabled)
+        Dim avi = AviInfo(SavedIn(CaptureFolder, "UF10_\d{10}\.avi").Single())
+        Assert.Equal(10, avi.Rate)
+        Assert.Equal("MJPG", avi.Handler)
+        Assert.InRange(avi.Frames, 19, 27)
+    End Sub
+
+    <Fact>
+    Public Sub RecordIntoAFolderThatCannotBeWrittenWarns()
+        TALDANEXModule.strFolderPath = "/proc/no-such-folder"
+        Assert.Equal("UF-10 Error", Answer("OK", Sub() Press(Main, Keys.F8)))
+        Assert.False(Main.RbStop1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub TheTimeLimitCompletesTheRecording()
+        TALDANEXModule.TimeLimit = "1"
+        Press(Main, Keys.F8)
+        Assert.False(Main.RbRecord1.Enabled)
+        Assert.True(PumpUntil(Function() Main.RbRecord1.Enabled, 5000))
+        Assert.False(TALDANEXModule.g_Recording)
+        Assert.InRange(AviInfo(SavedIn(CaptureFolder, "UF10_\d{10}\.avi").Single()).Frames, 8, 13)
+    End Sub
+
+    <Fact>
+    Public Sub AutoCaptureTakesAFramePerIntervalForTheTotalTimeAndCancelStartsNothing()
+        Answer("Cancel", Sub() Main.AutoCapToolStripMenuItem.PerformClick())
+        Assert.False(TALDANEXModule.g_Recording)
+
+        Answer("OK", Sub() Main.AutoCapToolStripMenuItem.PerformClick(),
+               Sub(dialog)
+                   CType(dialog, AutoCap).NumTotalTime.Value = 3
+                   CType(dialog, AutoCap).NumInterval.Value = 1
+               End Sub)
+        Assert.True(TALDANEXModule.g_Recording)
+        Assert.True(PumpUntil(Function() Not TALDANEXModule.g_Recording, 8000))
+        Dim avi = AviInfo(SavedIn(CaptureFolder, "UF10TL_\d{10}\.avi").Single())
+        Assert.Equal(15, avi.Rate)
+        Assert.InRange(avi.Frames, 3, 4)
+    End Sub
+
+    <Fact>
+    Public Sub PrintSavesTheStillAndThePreviewDrawsIt()
+        Dim drawn As Bitmap = Nothing
+        Dim preview As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler preview.Tick,
+            Sub()
+                If Main.PrintPreviewDialog1.Visible Then
+                    preview.Stop()
+                    Dim document = Main.PrintPreviewDialog1.Document
+                    Dim pages As New Printing.PreviewPrintController
+                    document.PrintController = pages
+                    document.Print()
+                    drawn = New Bitmap(pages.GetPreviewPageInfo()(0).Image)
+                    Main.PrintPreviewDialog1.Close()
+                End If
+            End Sub
+        preview.Start()
+        Assert.Equal("Print", Answer("OK", Sub() Main.PrintPToolStripMenuItem.PerformClick()))
+        preview.Dispose()
+
+        Using still = Image.FromFile("C:\Temp\123.bmp")
+            Assert.Equal(New Size(640, 480), still.Size)
+        End Using
+        Assert.NotNull(drawn)
+        Assert.NotEqual(drawn.GetPixel(10, 10), drawn.GetPixel(drawn.Width \ 4, drawn.Height \ 4))
+    End Sub
+
+    <Fact>
+    Public Sub WithHideOSDTheBoardRecordsWhileTheProgramDoesAndGetsTheQuality()
+        TALDANEXModule.HideOSD = True
+        TALDANEXModule.MPEGQuality = 40
+        Main.RbRecord1.PerformClick()
+        Assert.Equal(&H40, BoardStatus() And &H40)
+        Assert.Equal(40, Register(58))
+        Assert.True(PumpUntil(Function() TALDANEXModule.CaptureStatus, 3000))
+        Main.RbStop1.PerformClick()
+        Assert.Equal(0, BoardStatus() And &H40)
+        Assert.Equal(16, Register(58))
+
+        TALDANEXModule.TimeLimit = "1"
+        Press(Main, Keys.F8)
+        Assert.True(PumpUntil(Function() TALDANEXModule.CaptureStatus, 3000))
+        Assert.True(PumpUntil(Function() Not TALDANEXModule.g_Recording, 5000))
+        Assert.Equal(0, BoardStatus() And &H40)
+
+        TALDANEXModule.TimeLimit = "60"
+        Press(Main, Keys.F8)
+        Assert.True(PumpUntil(Function() TALDANEXModule.CaptureStatus, 3000))
+        Main.Close()
+        Assert.Equal(0, BoardStatus() And &H40)
+    End Sub
+
+    Private Function BoardStatus() As Integer
+        Dim value As Byte
+        TALDANEXModule.etLib2_I2cRead(&H99, 1, 0, 1, value)
+        Return value
+    End Function
+
+    Private Function Register(ByVal index As Integer) As Integer
+        Dim value As Integer
+        TALDANEXModule.etLib2_RegRead(index, 1, value)
+        Return value
+    End Function
+End Class
