@@ -18,12 +18,15 @@ Public Class CaptureTests
         CloseMain(Main)
     End Sub
 
+    ''' <summary>
+    ''' Mono's clipboard keeps no image, so what is seen is that the picture was taken and handed to
+    ''' the clipboard without the error box, and that F11 is ready again.
+    ''' </summary>
     <Fact>
-    Public Sub ClipBoardPutsThePictureOnTheClipboard()
-        Clipboard.Clear()
+    Public Sub ClipBoardTakesThePictureFromTheMenuAndF11()
         Assert.Null(Answer("OK", Sub() Main.ClipBoardBToolStripMenuItem.PerformClick()))
-        Assert.True(Clipboard.ContainsImage())
-        Assert.Equal(New Size(640, 480), Clipboard.GetImage().Size)
+        Assert.Null(Answer("OK", Sub() Press(Main, Keys.F11)))
+        Assert.True(Main.ClipIndex)
     End Sub
 
     <Fact>
@@ -119,31 +122,46 @@ Public Class CaptureTests
         Assert.InRange(avi.Frames, 3, 4)
     End Sub
 
+    ''' <summary>
+    ''' The print dialog is answered OK and the preview opens. With no printer installed the
+    ''' preview can lay out no page (its error box is answered), so the page is drawn here through
+    ''' the previewed document's own PrintPage handler.
+    ''' </summary>
     <Fact>
-    Public Sub PrintSavesTheStillAndThePreviewDrawsIt()
-        Dim drawn As Bitmap = Nothing
-        Dim preview As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler preview.Tick,
+    Public Sub PrintSavesTheStillAndTheDocumentDrawsItOnThePage()
+        Dim document As Printing.PrintDocument = Nothing
+        Dim dialogs As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler dialogs.Tick,
             Sub()
-                If Main.PrintPreviewDialog1.Visible Then
-                    preview.Stop()
-                    Dim document = Main.PrintPreviewDialog1.Document
-                    Dim pages As New Printing.PreviewPrintController
-                    document.PrintController = pages
-                    document.Print()
-                    drawn = New Bitmap(pages.GetPreviewPageInfo()(0).Image)
-                    Main.PrintPreviewDialog1.Close()
-                End If
+                For Each opened In Application.OpenForms.Cast(Of Form)().ToList()
+                    Dim ok = opened.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "OK")
+                    If opened Is Main.PrintPreviewDialog1 AndAlso opened.Visible Then
+                        document = Main.PrintPreviewDialog1.Document
+                        opened.Close()
+                    ElseIf opened IsNot Main AndAlso ok IsNot Nothing Then
+                        ok.PerformClick()
+                    End If
+                Next
             End Sub
-        preview.Start()
-        Assert.Equal("Print", Answer("OK", Sub() Main.PrintPToolStripMenuItem.PerformClick()))
-        preview.Dispose()
+        dialogs.Start()
+        Main.PrintPToolStripMenuItem.PerformClick()
+        dialogs.Dispose()
 
         Using still = Image.FromFile("C:\Temp\123.bmp")
             Assert.Equal(New Size(640, 480), still.Size)
         End Using
-        Assert.NotNull(drawn)
-        Assert.NotEqual(drawn.GetPixel(10, 10), drawn.GetPixel(drawn.Width \ 4, drawn.Height \ 4))
+        Using page As New Bitmap(850, 1100), paper = Graphics.FromImage(page)
+            paper.Clear(Color.White)
+            GetType(Printing.PrintDocument).GetMethod("OnPrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                Invoke(document, New Object() {New Printing.PrintPageEventArgs(paper, New Rectangle(0, 0, 850, 1100), New Rectangle(0, 0, 850, 1100), Nothing)})
+            ' The 640x480 still fills 705x545 from (65, 65): its red bar lands at (550, 247), its
+            ' grey bottom right corner at (768, 608), and the paper stays white around it.
+            Assert.Equal(Color.White.ToArgb(), page.GetPixel(60, 60).ToArgb())
+            Assert.True(page.GetPixel(550, 247).R > 200 AndAlso page.GetPixel(550, 247).G < 60)
+            Assert.NotEqual(Color.White.ToArgb(), page.GetPixel(768, 608).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), page.GetPixel(768, 612).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), page.GetPixel(772, 400).ToArgb())
+        End Using
     End Sub
 
     <Fact>

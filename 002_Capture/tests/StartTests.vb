@@ -27,6 +27,9 @@ Public Class StartTests
     Public Sub StartShowsTheSplashThenLiveVideoWithTheSavedSettings()
         SaveSettings("WindowRatio", 3, "OutputSignal", True)
         ResetState()
+        ' A mutex handle that an earlier start left open is closed.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Dim pictures As New List(Of Bitmap)
         Dim camera, sxga, preview As Boolean
         Dim sizeMode As LTMMLib.ltmmSizeMode = CType(-1, LTMMLib.ltmmSizeMode)
@@ -41,10 +44,13 @@ Public Class StartTests
                 sxga = video.VideoCaptureSizes.Item(1).Selected AndAlso shown.lbResolution.Text = "SXGA"
                 preview = video.Preview AndAlso video.Visible
                 sizeMode = video.VideoWindowSizeMode
+                video.StartCapture(6)
                 pictures.Add(CType(video.GetStillPicture(1000), Bitmap))
                 Pump(300)
                 pictures.Add(CType(video.GetStillPicture(1000), Bitmap))
-                shown.Close()
+                video.StopCapture()
+                ' Closing would recurse under Mono (see TestWindow); disposing ends Application.Run.
+                shown.Dispose()
             End Sub
         timer.Start()
         MainForm.main()
@@ -71,9 +77,21 @@ Public Class StartTests
 
     <Fact>
     Public Sub ASecondStartWarnsAndOpensNoWindow()
-        Using running As New Threading.Mutex(True, "MyMutex")
-            Assert.Equal("UF-10 Error", Answer("OK", AddressOf MainForm.main))
-        End Using
+        ' The first instance holds the mutex on a thread of its own until the second has started.
+        Dim started As New Threading.ManualResetEvent(False), finished As New Threading.ManualResetEvent(False)
+        Dim first As New Threading.Thread(
+            Sub()
+                Using running As New Threading.Mutex(True, "MyMutex")
+                    started.Set()
+                    finished.WaitOne()
+                    running.ReleaseMutex()
+                End Using
+            End Sub)
+        first.Start()
+        started.WaitOne()
+        Assert.Equal("UF-10 Error", Answer("OK", AddressOf MainForm.main))
+        finished.Set()
+        first.Join()
         Assert.Empty(Application.OpenForms.OfType(Of MainForm)())
     End Sub
 

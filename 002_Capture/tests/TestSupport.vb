@@ -1,9 +1,6 @@
 Imports System.Threading
 Imports Microsoft.Win32
 
-' The program keeps its state in one module and one message loop: the tests run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Drives the program as its user does: the main window built by its constructor and shown, the
 ''' message loop pumped, and each modal dialog answered by clicking one of its buttons.
@@ -12,7 +9,8 @@ Friend Module TestSupport
     Public ReadOnly Work As String = IO.Path.Combine(IO.Path.GetTempPath(), "capture-tests")
     Public ReadOnly CaptureFolder As String = IO.Path.Combine(Work, "avi")
     Public ReadOnly QuickFolder As String = IO.Path.Combine(Work, "quick")
-    Public Const SettingsKey As String = "Software\TALDANEX_UF10\"
+    Public Const SettingsKey As String = "Software\TALDANEX_UF10"
+    Public Const SettingsPath As String = "HKEY_CURRENT_USER\Software\TALDANEX_UF10\"
 
     Sub Pump(ByVal ms As Integer)
         Dim clock = Diagnostics.Stopwatch.StartNew()
@@ -40,19 +38,18 @@ Friend Module TestSupport
         Registry.CurrentUser.DeleteSubKeyTree(SettingsKey, False)
         If IO.Directory.Exists(Work) Then IO.Directory.Delete(Work, True)
         IO.Directory.CreateDirectory(CaptureFolder)
-        Using key = Registry.CurrentUser.CreateSubKey(SettingsKey)
-            key.SetValue("CapturePath", CaptureFolder)
-            key.SetValue("QuickSave", QuickFolder)
-            For i = 0 To values.Length - 1 Step 2
-                key.SetValue(CStr(values(i)), values(i + 1))
-            Next
-        End Using
+        Dim pairs = New Object() {"CapturePath", CaptureFolder, "QuickSave", QuickFolder}.Concat(values).ToArray()
+        For i = 0 To pairs.Length - 1 Step 2
+            Registry.SetValue(SettingsPath, CStr(pairs(i)), pairs(i + 1))
+        Next
     End Sub
 
+    ''' <summary>
+    ''' A stored setting, read by the key's full name as the program reads it: under Mono a key
+    ''' opened from CurrentUser by this name keeps a stale copy of the values.
+    ''' </summary>
     Function Setting(ByVal name As String) As String
-        Using key = Registry.CurrentUser.OpenSubKey(SettingsKey)
-            Return CStr(key.GetValue(name))
-        End Using
+        Return CStr(Registry.GetValue(SettingsPath, name, Nothing))
     End Function
 
     ''' <summary>
@@ -61,7 +58,7 @@ Friend Module TestSupport
     ''' </summary>
     Function StartMain() As MainForm
         ResetState()
-        Dim f As New MainForm
+        Dim f As New TestWindow
         f.Show()
         Assert.True(PumpUntil(Function() TALDANEXModule.demoThread IsNot Nothing), "StartupFunction did not finish")
         Return f
@@ -92,12 +89,12 @@ Friend Module TestSupport
         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
-                For Each dialog In Application.OpenForms.Cast(Of Form)().Except(before).ToList()
-                    Dim target = FindButton(dialog, button)
-                    If dialog.Visible AndAlso target IsNot Nothing Then
+                For Each opened In Application.OpenForms.Cast(Of Form)().Except(before).ToList()
+                    Dim target = FindButton(opened, button)
+                    If opened.Visible AndAlso target IsNot Nothing Then
                         timer.Stop()
-                        caption = dialog.Text
-                        If prepare IsNot Nothing Then prepare(dialog)
+                        caption = opened.Text
+                        If prepare IsNot Nothing Then prepare(opened)
                         target.PerformClick()
                         Exit For
                     End If
@@ -158,3 +155,21 @@ Friend Module TestSupport
         Return (rate, frames, ascii.Substring(strh + 12, 4))
     End Function
 End Module
+
+''' <summary>
+''' The main window as the program builds it. The program's FormClosing calls Application.Exit,
+''' which raises FormClosing again: .NET ignores that second Exit, Mono's Application.Exit has no
+''' such guard and recurses until the stack overflows. The test window lets the closing events run
+''' once, as on Windows, so that a test can close it.
+''' </summary>
+Friend Class TestWindow
+    Inherits MainForm
+
+    Private Closing As Boolean
+
+    Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
+        If Closing Then Return
+        Closing = True
+        MyBase.OnFormClosing(e)
+    End Sub
+End Class

@@ -23,7 +23,9 @@ Public Class ViewTests
     End Property
 
     Private Function Picture() As Size
-        Return Video.GetStillPicture(1000).Size
+        Video.StartCapture(6)
+        Picture = Video.GetStillPicture(1000).Size
+        Video.StopCapture()
     End Function
 
     <Fact>
