@@ -225,7 +225,7 @@ Namespace AxLTMMLib
             If mAvi IsNot Nothing Then
                 Try
                     FinishCapture()
-                Catch ex As IOException
+                Catch ex As Exception
                     RaiseEvent ErrorAbort(Me, New _IltmmCaptureCtrlEvents_ErrorAbortEvent())
                 End Try
             End If
@@ -284,10 +284,10 @@ Namespace AxLTMMLib
                     RaiseEvent Progress(Me, New _IltmmCaptureCtrlEvents_ProgressEvent())
                 End If
                 If ended Then FinishCapture()
-            Catch ex As IOException
+            Catch ex As Exception
                 Try
                     FinishCapture()
-                Catch ex2 As IOException
+                Catch ex2 As Exception
                 End Try
                 RaiseEvent ErrorAbort(Me, New _IltmmCaptureCtrlEvents_ErrorAbortEvent())
                 Exit Sub
@@ -423,7 +423,7 @@ Namespace AxLTMMLib
                 mTimer = Nothing
                 Try
                     FinishCapture()
-                Catch ex As IOException
+                Catch ex As Exception
                 End Try
                 If mShown IsNot Nothing Then mShown.Dispose()
                 mShown = Nothing

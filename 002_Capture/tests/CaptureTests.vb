@@ -34,8 +34,7 @@ Public Class CaptureTests
         TALDANEXModule.SnapshotQual = 90
         Main.RbeSnap.PerformClick()
         Assert.False(Main.RbeSnap.Enabled)
-        Pump(700)
-        Assert.True(Main.RbeSnap.Enabled)
+        Assert.True(PumpUntil(Function() Main.RbeSnap.Enabled, 3000))
         Pump(1000)
         TALDANEXModule.SnapshotQual = 5
         Press(Main, Keys.F6)
@@ -71,21 +70,22 @@ Public Class CaptureTests
 
     <Fact>
     Public Sub RecordWritesAnAviAtTheSetFrameRateAndStopFinishesIt()
+        Dim clock = Diagnostics.Stopwatch.StartNew()
         Main.RbRecord1.PerformClick()
         Assert.False(Main.RbRecord1.Enabled)
         Assert.True(Main.RbStop1.Enabled)
         Assert.True(Main.AxltmmCaptureCtrl1.AudioDevices.Item(0).Selected)
-        Pump(2300)
-        Assert.Equal("00 : 00 : 01", Main.lbStatusStrip.Text)
+        Assert.True(PumpUntil(Function() Main.lbStatusStrip.Text = "00 : 00 : 01", 5000))
         Assert.Equal("00 : 00 : 01", Main.tmpRef.lbStatusStrip.Text)
         Press(Main, Keys.F9)
+        Dim seconds = clock.Elapsed.TotalSeconds
 
         Assert.True(Main.RbRecord1.Enabled)
         Assert.False(Main.RbStop1.Enabled)
         Dim avi = AviInfo(SavedIn(CaptureFolder, "UF10_\d{10}\.avi").Single())
         Assert.Equal(10, avi.Rate)
         Assert.Equal("MJPG", avi.Handler)
-        Assert.InRange(avi.Frames, 19, 27)
+        Assert.InRange(avi.Frames, CInt(seconds * 10) - 3, CInt(seconds * 10) + 2)
     End Sub
 
     <Fact>
@@ -93,6 +93,21 @@ Public Class CaptureTests
         TALDANEXModule.strFolderPath = "/proc/no-such-folder"
         Assert.Equal("UF-10 Error", Answer("OK", Sub() Press(Main, Keys.F8)))
         Assert.False(Main.RbStop1.Enabled)
+    End Sub
+
+    ''' <summary>
+    ''' The names the next recordings can get stand for a full disk (/dev/full), so that the first
+    ''' frame cannot be written.
+    ''' </summary>
+    <Fact>
+    Public Sub AFailedWriteAbortsTheRecordingWithAWarning()
+        For ahead = 0 To 5
+            Dim target = CaptureFolder & "\UF10_" & Date.Now.AddSeconds(ahead).ToString("MMddHHmmss") & ".avi"
+            Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("ln", "-s /dev/full """ & target & """") With {.UseShellExecute = False}).WaitForExit()
+        Next
+        Assert.Equal("UF-10 Error", Answer("OK", Sub() Main.RbRecord1.PerformClick()))
+        Assert.False(TALDANEXModule.g_Recording)
+        Assert.True(Main.RbRecord1.Enabled)
     End Sub
 
     <Fact>

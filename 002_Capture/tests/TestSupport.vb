@@ -165,11 +165,11 @@ End Module
 Friend Class TestWindow
     Inherits MainForm
 
-    Private Closing As Boolean
+    Private ClosingRaised As Boolean
 
     Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
-        If Closing Then Return
-        Closing = True
+        If ClosingRaised Then Return
+        ClosingRaised = True
         MyBase.OnFormClosing(e)
     End Sub
 End Class

@@ -35,14 +35,15 @@ Public Class ViewTests
             (Sub() Press(Main, Keys.F1), 4, 0),
             (Sub() Main.btn100.PerformClick(), 2, 1),
             (Sub() Main.FitToWindowTToolStripMenuItem.PerformClick(), 0, 2),
-            (Sub() Main.btnStretch.PerformClick(), 1, 3)}
+            (Sub() Main.btnStretch.PerformClick(), 1, 3),
+            (Sub() Press(Main.tmpRef, Keys.F2), 2, 1)}
         For Each view In views
             view.Go()
             Assert.Equal(view.Mode, CInt(Video.VideoWindowSizeMode))
             Assert.Equal({view.Item}, Enumerable.Range(0, 4).Where(Function(i) items(i).Checked))
         Next
         CloseMain(Main)
-        Assert.Equal("4", Setting("WindowRatio"))
+        Assert.Equal("2", Setting("WindowRatio"))
     End Sub
 
     <Fact>
@@ -57,11 +58,12 @@ Public Class ViewTests
         move.Invoke(Video, New Object() {New MouseEventArgs(MouseButtons.None, 0, Main.XPosi + 9, Main.YPosi + 9, 0)})
         Assert.True(Main.tmpRef.Visible)
 
-        Press(Main, Keys.F8)
+        Main.tmpRef.BtnRecordMini.PerformClick()
         Dim seen As New HashSet(Of Boolean)
         PumpUntil(Function() seen.Add(Main.PlRecording.Visible) AndAlso seen.Count = 2, 3000)
         Assert.Equal(2, seen.Count)
-        Press(Main, Keys.F9)
+        Main.tmpRef.btnStopMini.PerformClick()
+        Assert.False(TALDANEXModule.g_Recording)
 
         Press(Main.tmpRef, Keys.Escape)
         Assert.Equal(FormBorderStyle.Sizable, Main.FormBorderStyle)
