@@ -314,6 +314,7 @@ namespace LTMMLib
         [return: MarshalAs(UnmanagedType.IDispatch)]
         object GetSubObjectDispatch([In] int ObjType);
     }
+
     /// <summary>
     /// The root of the convert interfaces: version 2 repeats exactly these members. The library's
     /// documentation gives no GUID for it, so it is declared without ComImport and Guid.
