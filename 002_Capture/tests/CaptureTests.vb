@@ -89,6 +89,38 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub TheElapsedTimeCarriesSecondsIntoMinutesAndMinutesIntoHours()
+        Dim field = Function(name As String) GetType(MainForm).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        field("Time").SetValue(Main, 3599)
+        field("Timesec").SetValue(Main, 59)
+        field("Timemin").SetValue(Main, 59)
+        field("Timehour").SetValue(Main, 0)
+        Dim tick = GetType(Windows.Forms.Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        tick.Invoke(Main.RecordTimer, New Object() {EventArgs.Empty})
+        Assert.Equal("00 : 59 : 59", Main.lbStatusStrip.Text)
+        tick.Invoke(Main.RecordTimer, New Object() {EventArgs.Empty})
+        Assert.Equal("01 : 00 : 00", Main.lbStatusStrip.Text)
+        Assert.Equal("01 : 00 : 00", Main.tmpRef.lbStatusStrip.Text)
+    End Sub
+
+    ''' <summary>
+    ''' The MJPEG camera keeps an AVI target: the text after the last dot becomes avi, and a name
+    ''' without a dot gives only the extension.
+    ''' </summary>
+    <Fact>
+    Public Sub TheDefaultFormatSwapsTheExtensionForAvi()
+        Dim setDefaultFormat = GetType(MainForm).GetMethod("SetDefaultFormat", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim video = Main.AxltmmCaptureCtrl1
+        For Each swap In {("clip.take1.mpg", "clip.take1.avi"), ("clip", "avi")}
+            video.TargetFile = swap.Item1
+            video.TargetFormat = 11
+            setDefaultFormat.Invoke(Main, Nothing)
+            Assert.Equal(swap.Item2, video.TargetFile)
+            Assert.Equal(0, video.TargetFormat)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub RecordIntoAFolderThatCannotBeWrittenWarns()
         TALDANEXModule.strFolderPath = "/proc/no-such-folder"
         Assert.Equal("UF-10 Error", Answer("OK", Sub() Press(Main, Keys.F8)))
@@ -101,8 +133,9 @@ Public Class CaptureTests
     ''' </summary>
     <Fact>
     Public Sub AFailedWriteAbortsTheRecordingWithAWarning()
-        For ahead = 0 To 5
-            Dim target = CaptureFolder & "\UF10_" & Date.Now.AddSeconds(ahead).ToString("MMddHHmmss") & ".avi"
+        Dim start = Date.Now
+        For ahead = 0 To 9
+            Dim target = CaptureFolder & "\UF10_" & start.AddSeconds(ahead).ToString("MMddHHmmss") & ".avi"
             Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("ln", "-s /dev/full """ & target & """") With {.UseShellExecute = False}).WaitForExit()
         Next
         Assert.Equal("UF-10 Error", Answer("OK", Sub() Main.RbRecord1.PerformClick()))

@@ -64,7 +64,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub PortraitOptionsComputeTheCropEdgesOfACustomRatio()
-        Dim okWhenWide = True
+        Dim okWhenWide = True, okWhenEmpty = True, typed = ""
         Answer("OK", Sub() Main.PortraitOptionPToolStripMenuItem.PerformClick(),
                Sub(dialog)
                    Dim options = CType(dialog, Portrait)
@@ -73,8 +73,14 @@ Public Class DialogTests
                    options.RadTextHeight.Text = "3"
                    okWhenWide = options.btnOK.Enabled
                    options.RadTextWidth.Text = "2"
+                   options.RadTextWidth.Text = ""
+                   okWhenEmpty = options.btnOK.Enabled
+                   options.RadTextWidth.Text = "x2"
+                   typed = options.RadTextWidth.Text
                End Sub)
         Assert.False(okWhenWide)
+        Assert.False(okWhenEmpty)
+        Assert.Equal("2", typed)
         Assert.Equal(5, TALDANEXModule.PictureRate)
         Assert.Equal(160, TALDANEXModule.PortraitLeftVGA)
         Assert.Equal(480, TALDANEXModule.PortraitRightVGA)

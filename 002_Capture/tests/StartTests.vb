@@ -95,28 +95,72 @@ Public Class StartTests
         Assert.Empty(Application.OpenForms.OfType(Of MainForm)())
     End Sub
 
+    ''' <summary>
+    ''' The settings RegistryLoad reads into the module and the window, under the value names
+    ''' RegistryMake writes (OutputSignal, CropOption and CropMode hold Resolution, PictureRate and
+    ''' CropFilterindex).
+    ''' </summary>
+    Private Function Loaded(ByVal f As MainForm) As Object
+        Return (TALDANEXModule.TimeLimit, TALDANEXModule.FrameRateNumber, TALDANEXModule.MPEGQuality, TALDANEXModule.SnapshotQual,
+                TALDANEXModule.HideTime, TALDANEXModule.AutoCaptureTime, TALDANEXModule.AutoCaptureFrame, TALDANEXModule.PictureRate,
+                TALDANEXModule.PortraitLeftVGA, TALDANEXModule.PortraitRightSXGA, TALDANEXModule.PortTextHeight,
+                TALDANEXModule.Resolution, f.CropFilterindex, TALDANEXModule.HideOSD, TALDANEXModule.AudioDeviceIndex)
+    End Function
+
     <Fact>
     Public Sub ClosingSavesTheSettingsAndTheNextStartLoadsThem()
+        ' Values missing from the key load as their defaults.
         SaveSettings()
+        TALDANEXModule.TimeLimit = "1"
+        TALDANEXModule.HideTime = 0
+        TALDANEXModule.PortraitRightSXGA = 0
+        TALDANEXModule.AudioDeviceIndex = False
         Dim f = StartMain()
-        TALDANEXModule.WindowRatio = 4
+        Assert.Equal(("144000", 30, 48, 15, 2500, 3600, 5, 1, 140L, 1024L, 4L, False, False, False, True), Loaded(f))
+
+        TALDANEXModule.WindowRatio = 1
+        TALDANEXModule.TimeLimit = "60"
+        TALDANEXModule.FrameRateNumber = 10
+        TALDANEXModule.MPEGQuality = 30
         TALDANEXModule.SnapshotQual = 5
         TALDANEXModule.HideTime = 1500
         TALDANEXModule.AutoCaptureTime = 60
+        TALDANEXModule.AutoCaptureFrame = 2
+        TALDANEXModule.PictureRate = 5
+        TALDANEXModule.PortraitLeftVGA = 160
+        TALDANEXModule.PortraitRightSXGA = 981
+        TALDANEXModule.PortTextHeight = 3
+        TALDANEXModule.Resolution = True
+        f.CropFilterindex = True
+        TALDANEXModule.HideOSD = True
+        TALDANEXModule.AudioDeviceIndex = False
+        Dim saved = Loaded(f)
         CloseMain(f)
-        Assert.Equal("4", Setting("WindowRatio"))
+        Assert.Equal("1", Setting("WindowRatio"))
         Assert.Equal(CaptureFolder, Setting("CapturePath"))
 
         TALDANEXModule.WindowRatio = 2
+        TALDANEXModule.TimeLimit = "1"
         TALDANEXModule.SnapshotQual = 15
-        TALDANEXModule.HideTime = 0
-        TALDANEXModule.AutoCaptureTime = 0
+        TALDANEXModule.PictureRate = 1
+        TALDANEXModule.Resolution = False
+        TALDANEXModule.HideOSD = False
         f = StartMain()
-        Assert.Equal(LTMMLib.ltmmSizeMode.ltmmStretchToWindow, f.AxltmmCaptureCtrl1.VideoWindowSizeMode)
-        Assert.Equal(5, TALDANEXModule.SnapshotQual)
-        Assert.Equal(1500, TALDANEXModule.HideTime)
-        Assert.Equal(60, TALDANEXModule.AutoCaptureTime)
+        Assert.Equal(saved, Loaded(f))
         Assert.Equal(CaptureFolder, f.lbOutput.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TheCameraIsChosenByItsNameBeforeItsVidAndPid()
+        SaveSettings()
+        ChangeCamera(Function(line) line.Replace("USB Video Device", "Other Camera").Replace("vid_0839&pid_1095", "vid_1234&pid_5678") & vbLf & line)
+        Dim f = StartMain()
+        Assert.True(f.AxltmmCaptureCtrl1.VideoDevices.Item(1).Selected)
+        CloseMain(f)
+
+        ChangeCamera(Function(line) line & vbLf & line.Replace("USB Video Device", "Quavilor Digital Presenter").Replace("vid_0839&pid_1095", "vid_1234&pid_5678"))
+        f = StartMain()
+        Assert.True(f.AxltmmCaptureCtrl1.VideoDevices.Item(1).Selected)
     End Sub
 
     <Fact>
