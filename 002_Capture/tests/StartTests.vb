@@ -141,10 +141,19 @@ Public Class StartTests
 
         TALDANEXModule.WindowRatio = 2
         TALDANEXModule.TimeLimit = "1"
+        TALDANEXModule.FrameRateNumber = 30
+        TALDANEXModule.MPEGQuality = 48
         TALDANEXModule.SnapshotQual = 15
+        TALDANEXModule.HideTime = 0
+        TALDANEXModule.AutoCaptureTime = 0
+        TALDANEXModule.AutoCaptureFrame = 0
         TALDANEXModule.PictureRate = 1
+        TALDANEXModule.PortraitLeftVGA = 0
+        TALDANEXModule.PortraitRightSXGA = 0
+        TALDANEXModule.PortTextHeight = 0
         TALDANEXModule.Resolution = False
         TALDANEXModule.HideOSD = False
+        TALDANEXModule.AudioDeviceIndex = True
         f = StartMain()
         Assert.Equal(saved, Loaded(f))
         Assert.Equal(CaptureFolder, f.lbOutput.Text)
