@@ -95,10 +95,9 @@ Public Class CaptureTests
         field("Timesec").SetValue(Main, 59)
         field("Timemin").SetValue(Main, 59)
         field("Timehour").SetValue(Main, 0)
-        Dim tick = GetType(Windows.Forms.Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        tick.Invoke(Main.RecordTimer, New Object() {EventArgs.Empty})
+        CallHidden(GetType(Windows.Forms.Timer), "OnTick", Main.RecordTimer, EventArgs.Empty)
         Assert.Equal("00 : 59 : 59", Main.lbStatusStrip.Text)
-        tick.Invoke(Main.RecordTimer, New Object() {EventArgs.Empty})
+        CallHidden(GetType(Windows.Forms.Timer), "OnTick", Main.RecordTimer, EventArgs.Empty)
         Assert.Equal("01 : 00 : 00", Main.lbStatusStrip.Text)
         Assert.Equal("01 : 00 : 00", Main.tmpRef.lbStatusStrip.Text)
     End Sub
@@ -109,12 +108,11 @@ Public Class CaptureTests
     ''' </summary>
     <Fact>
     Public Sub TheDefaultFormatSwapsTheExtensionForAvi()
-        Dim setDefaultFormat = GetType(MainForm).GetMethod("SetDefaultFormat", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Dim video = Main.AxltmmCaptureCtrl1
         For Each swap In {("clip.take1.mpg", "clip.take1.avi"), ("clip", "avi")}
             video.TargetFile = swap.Item1
             video.TargetFormat = 11
-            setDefaultFormat.Invoke(Main, Nothing)
+            CallHidden(GetType(MainForm), "SetDefaultFormat", Main)
             Assert.Equal(swap.Item2, video.TargetFile)
             Assert.Equal(0, video.TargetFormat)
         Next
@@ -200,8 +198,8 @@ Public Class CaptureTests
         End Using
         Using page As New Bitmap(850, 1100), paper = Graphics.FromImage(page)
             paper.Clear(Color.White)
-            GetType(Printing.PrintDocument).GetMethod("OnPrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                Invoke(document, New Object() {New Printing.PrintPageEventArgs(paper, New Rectangle(0, 0, 850, 1100), New Rectangle(0, 0, 850, 1100), Nothing)})
+            CallHidden(GetType(Printing.PrintDocument), "OnPrintPage", document,
+                       New Printing.PrintPageEventArgs(paper, New Rectangle(0, 0, 850, 1100), New Rectangle(0, 0, 850, 1100), Nothing))
             ' The 640x480 still fills 705x545 from (65, 65): its red bar lands at (550, 247), its
             ' grey bottom right corner at (768, 608), and the paper stays white around it.
             Assert.Equal(Color.White.ToArgb(), page.GetPixel(60, 60).ToArgb())

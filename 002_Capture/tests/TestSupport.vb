@@ -133,8 +133,15 @@ Friend Module TestSupport
     ''' A key as the window receives it, whichever control has the focus (KeyPreview).
     ''' </summary>
     Sub Press(ByVal window As Form, ByVal key As Keys)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(window, New Object() {New KeyEventArgs(key)})
+        CallHidden(GetType(Control), "OnKeyDown", window, New KeyEventArgs(key))
+    End Sub
+
+    ''' <summary>
+    ''' Calls the protected or private method name that declaring holds, on target: what the
+    ''' framework calls when an event comes, or a step of the program that nothing public reaches.
+    ''' </summary>
+    Sub CallHidden(ByVal declaring As Type, ByVal name As String, ByVal target As Object, ByVal ParamArray args() As Object)
+        declaring.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
     End Sub
 
     ''' <summary>

@@ -54,8 +54,7 @@ Public Class ViewTests
         Assert.True(Main.tmpRef.Visible)
         Assert.True(PumpUntil(Function() Not Main.tmpRef.Visible, 3000))
 
-        Dim move = GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        move.Invoke(Video, New Object() {New MouseEventArgs(MouseButtons.None, 0, Main.XPosi + 9, Main.YPosi + 9, 0)})
+        CallHidden(GetType(Control), "OnMouseMove", Video, New MouseEventArgs(MouseButtons.None, 0, Main.XPosi + 9, Main.YPosi + 9, 0))
         Assert.True(Main.tmpRef.Visible)
 
         Main.tmpRef.BtnRecordMini.PerformClick()
