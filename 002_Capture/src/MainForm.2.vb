@@ -49,6 +49,10 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' The FormClosing that Application.Exit below raises again returns at once.
+        Static closing As Boolean
+        If closing Then Exit Sub
+        closing = True
         etLib2_Release()
         done = False
         ' A running capture is stopped before the settings are written and the application exits.

@@ -49,8 +49,7 @@ Public Class StartTests
                 Pump(300)
                 pictures.Add(CType(video.GetStillPicture(1000), Bitmap))
                 video.StopCapture()
-                ' Closing would recurse under Mono (see TestWindow); disposing ends Application.Run.
-                shown.Dispose()
+                shown.Close()
             End Sub
         timer.Start()
         MainForm.main()

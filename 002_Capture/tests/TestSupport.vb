@@ -58,7 +58,7 @@ Friend Module TestSupport
     ''' </summary>
     Function StartMain() As MainForm
         ResetState()
-        Dim f As New TestWindow
+        Dim f As New MainForm
         f.Show()
         Assert.True(PumpUntil(Function() TALDANEXModule.demoThread IsNot Nothing), "StartupFunction did not finish")
         Return f
@@ -162,21 +162,3 @@ Friend Module TestSupport
         Return (rate, frames, ascii.Substring(strh + 12, 4))
     End Function
 End Module
-
-''' <summary>
-''' The main window as the program builds it. The program's FormClosing calls Application.Exit,
-''' which raises FormClosing again: .NET ignores that second Exit, Mono's Application.Exit has no
-''' such guard and recurses until the stack overflows. The test window lets the closing events run
-''' once, as on Windows, so that a test can close it.
-''' </summary>
-Friend Class TestWindow
-    Inherits MainForm
-
-    Private ClosingRaised As Boolean
-
-    Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
-        If ClosingRaised Then Return
-        ClosingRaised = True
-        MyBase.OnFormClosing(e)
-    End Sub
-End Class
