@@ -397,8 +397,8 @@ Namespace AxLTMMLib
             Dim h As Integer = mShown.Height
             Select Case CInt(mSizeMode)
                 Case 1
-                    e.Graphics.DrawImage(mShown, 0, 0, cw, ch)
-                    Exit Sub
+                    w = cw
+                    h = ch
                 Case 2
                     ' normal size: the frame's own pixels
                 Case 4
@@ -409,7 +409,13 @@ Namespace AxLTMMLib
                     w = CInt(w * scale)
                     h = CInt(h * scale)
             End Select
-            e.Graphics.DrawImage(mShown, (cw - w) \ 2, (ch - h) \ 2, w, h)
+            ' libgdiplus on X11 draws nothing for a 1280x1024 frame drawn 1:1, so it goes in bands of 256 rows.
+            Dim x As Integer = (cw - w) \ 2
+            Dim y As Integer = (ch - h) \ 2
+            For top As Integer = 0 To mShown.Height - 1 Step 256
+                Dim rows As Integer = Math.Min(256, mShown.Height - top)
+                e.Graphics.DrawImage(mShown, Rectangle.FromLTRB(x, y + top * h \ mShown.Height, x + w, y + (top + rows) * h \ mShown.Height), New Rectangle(0, top, mShown.Width, rows), GraphicsUnit.Pixel)
+            Next
         End Sub
 
         Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
