@@ -232,7 +232,9 @@ Namespace AxLTMMLib
         End Sub
 
         ''' <summary>
-        ''' Still mode only: format 0 writes a BMP, 2 a JPEG at Quality (0-100).
+        ''' Still mode only: format 0 writes a BMP, 2 a JPEG. Quality is a compression factor, the lower
+        ''' the better and bigger the picture (5 better than 15 better than 90): the encoder's quality
+        ''' is 100 minus the factor, kept within 0-100.
         ''' </summary>
         Public Sub SaveStillBitmap(ByVal FileName As String, ByVal Format As Integer, ByVal Quality As Integer, ByVal Flags As Integer, ByVal TimeOut As Integer)
             If Format <> 0 AndAlso Format <> 2 Then Throw New ArgumentException("Still format " & Format & " is not supported.", "Format")
@@ -240,7 +242,7 @@ Namespace AxLTMMLib
                 If Format = 0 Then
                     frame.Save(fs, ImageFormat.Bmp)
                 Else
-                    SaveJpeg(frame, fs, Quality)
+                    SaveJpeg(frame, fs, 100 - Quality)
                 End If
             End Using
         End Sub

@@ -47,7 +47,7 @@ Public Class CaptureTests
             Assert.Equal(ImageFormat.Jpeg.Guid, picture.RawFormat.Guid)
             Assert.Equal(New Size(640, 480), picture.Size)
         End Using
-        Assert.True(New IO.FileInfo(saved(1)).Length < New IO.FileInfo(saved(0)).Length)
+        Assert.True(New IO.FileInfo(saved(1)).Length > New IO.FileInfo(saved(0)).Length)
     End Sub
 
     <Fact>
