@@ -131,6 +131,9 @@ Public Class MControl
                     ' Returning here skips the Escape check below.
                     Return
                 Catch ex As Exception
+                    ' A failed grab leaves still mode (a recording goes on) and F11 ready again.
+                    If Not TALDANEXModule.g_Recording Then myParentForm.AxltmmCaptureCtrl1.StopCapture()
+                    myParentForm.ClipIndex = True
                     MsgBox("클립보드에 저장중에 오류가 발생했습니다:" + vbCrLf + Err.Description)
                 End Try
             End If
@@ -180,11 +183,11 @@ Public Class MControl
 
     Private Sub BtnQSaveMini_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnQSaveMini.Click
         ' The timer stays off during the save so it cannot fire mid-call, and it is turned on
-        ' afterwards even if it was off before.
+        ' afterwards even if it was off before, unless a HideTime of 0 keeps the panel shown.
         myParentForm.ControlTimer.Enabled = False
         Button12.Focus()
         myParentForm.QuickSaveFunc()
-        myParentForm.ControlTimer.Enabled = True
+        myParentForm.ControlTimer.Enabled = TALDANEXModule.HideTime <> 0
 
     End Sub
 
@@ -217,7 +220,7 @@ Public Class MControl
         myParentForm.ControlTimer.Enabled = False
         Button12.Focus()
         myParentForm.RecordAVI()
-        myParentForm.ControlTimer.Enabled = True
+        myParentForm.ControlTimer.Enabled = TALDANEXModule.HideTime <> 0
 
     End Sub
 
@@ -225,7 +228,7 @@ Public Class MControl
         myParentForm.ControlTimer.Enabled = False
         Button12.Focus()
         myParentForm.RecordStop()
-        myParentForm.ControlTimer.Enabled = True
+        myParentForm.ControlTimer.Enabled = TALDANEXModule.HideTime <> 0
 
     End Sub
 

@@ -264,7 +264,10 @@ Partial Public Class MainForm
                 modetimer2.Enabled = True
                 System.Windows.Forms.Application.DoEvents()
             Catch ex As Exception
-
+                ' A failed save leaves still mode, hides the panel and tells the user.
+                AxltmmCaptureCtrl1.StopCapture()
+                PanelQuick.Hide()
+                MessageBox.Show("저장에 실패하였습니다. 하드디스크 용량을 체크해보세요.", "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
         End If
     End Sub
@@ -302,7 +305,9 @@ Partial Public Class MainForm
             System.Windows.Forms.Application.DoEvents()
 
         Catch ex As Exception
-
+            ' A failed save leaves still mode (a recording goes on) and tells the user.
+            If Not g_Recording Then AxltmmCaptureCtrl1.StopCapture()
+            MessageBox.Show("저장에 실패하였습니다. 하드디스크 용량을 체크해보세요.", "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
@@ -337,6 +342,8 @@ Partial Public Class MainForm
                 AxltmmCaptureCtrl1.AllocTarget(1)
 
             Catch ex As Exception
+                ' The recording that did not start is undone as by Stop.
+                RecordStop()
                 MessageBox.Show("해당 폴더에 저장 권한이 없습니다. 권한을 올려서 재접속하거나, 다른 폴더에 저장하길 권장합니다.", "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End Try
@@ -406,19 +413,23 @@ Partial Public Class MainForm
                 End If
 
             Catch ex As Exception
-
+                ' A capture that did not start is undone as by Stop, and the user is told.
+                RecordStop()
+                AxltmmCaptureCtrl1.Show()
+                MessageBox.Show(ex.Message, "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
             End Try
 
             Try
 
                 Dim mpegq As Integer = MPEGQuality
                 iResults = etLib2_RegWrite(58, 1, mpegq)
-                ' The control hidden before capture setup is shown again here, even when setup
-                ' threw.
+                ' The control hidden before capture setup is shown again here, or in the catch
+                ' when the write throws.
                 AxltmmCaptureCtrl1.Show()
 
             Catch ex As Exception
-
+                AxltmmCaptureCtrl1.Show()
             End Try
 
             If g_FullMode Then

@@ -180,6 +180,9 @@ Partial Public Class MainForm
                     Exit Sub
 
                 Catch ex As Exception
+                    ' A failed grab leaves still mode (a recording goes on) and F11 ready again.
+                    If Not g_Recording Then AxltmmCaptureCtrl1.StopCapture()
+                    ClipIndex = True
                     MsgBox("클립보드에 저장중에 오류가 발생했습니다:" & vbCrLf & Err.Description)
                 End Try
             End If
@@ -246,6 +249,7 @@ Partial Public Class MainForm
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\TALDANEX_UF10\", "TLTime", "3600")
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\TALDANEX_UF10\", "TLInterval", "5")
         End If
+        objRegistryKey.Close()
         ' The value names do not match the field names (OutputSignal holds Resolution, CropOption
         ' holds PictureRate, CropMode holds CropFilterindex). RegistryLoad must use the same
         ' names, spelled exactly as here.
@@ -311,6 +315,7 @@ Partial Public Class MainForm
             HideTime = CInt(CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TALDANEX_UF10\", "HideTime", "2500")))
             AutoCaptureTime = CInt(CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TALDANEX_UF10\", "TLTime", "3600")))
             AutoCaptureFrame = CInt(CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\TALDANEX_UF10\", "TLInterval", "5")))
+            objRegistryKey.Close()
         End If
 
     End Sub
@@ -504,6 +509,7 @@ Partial Public Class MainForm
             Application.DoEvents()
 
         Catch ex As Exception
+            Call AxltmmCaptureCtrl1.Show()
             Exit Sub
         End Try
 
@@ -542,6 +548,7 @@ Partial Public Class MainForm
             Application.DoEvents()
 
         Catch ex As Exception
+            Call AxltmmCaptureCtrl1.Show()
             Exit Sub
         End Try
         ' The 640 x 480 source size is set only when the switch completes without an exception.

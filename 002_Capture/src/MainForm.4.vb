@@ -504,6 +504,7 @@ Partial Public Class MainForm
 
         Exit Sub
 ERROR_HANDLER:
+        AxltmmCaptureCtrl1.StopCapture()
         MsgBox("클립보드에 저장중에 오류가 발생했습니다:" & vbCrLf & Err.Description)
 
     End Sub
@@ -556,6 +557,9 @@ ERROR_HANDLER:
             System.Windows.Forms.Application.DoEvents()
 
         Catch ex As Exception
+            ' A failed save leaves still mode and tells the user.
+            AxltmmCaptureCtrl1.StopCapture()
+            MessageBox.Show("저장에 실패하였습니다. 하드디스크 용량을 체크해보세요.", "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
 
@@ -623,6 +627,8 @@ ERROR_HANDLER:
                 ' shown here and capture never starts.
                 AxltmmCaptureCtrl1.AllocTarget(1)
             Catch ex As Exception
+                ' The recording that did not start is undone as by Stop.
+                RecordStop()
                 MessageBox.Show("해당 폴더에 저장 권한이 없습니다. 권한을 올려서 재접속하거나, 다른 폴더에 저장하길 권장합니다.", "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End Try
@@ -644,6 +650,11 @@ ERROR_HANDLER:
                     DoCapture(5)
                 End If
             Catch ex As Exception
+                ' A capture that did not start is undone as by Stop, and the user is told.
+                RecordStop()
+                AxltmmCaptureCtrl1.Show()
+                MessageBox.Show(ex.Message, "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
             End Try
             Try
                 Dim a As Integer
@@ -655,12 +666,11 @@ ERROR_HANDLER:
                 ' started.
                 a = TALDANEXModule.etLib2_RegWrite(58, 1, src)
 
-                ' Show is inside this Try, so the preview reappears only if the register write
-                ' succeeds.
+                ' The preview reappears here, or in the catch when the register write throws.
                 AxltmmCaptureCtrl1.Show()
 
             Catch ex As Exception
-
+                AxltmmCaptureCtrl1.Show()
             End Try
         End If
 
@@ -743,6 +753,7 @@ ERROR_HANDLER:
         ' Create the printing font.
         Dim printFont As New Font("Arial", 35, FontStyle.Regular)
         e.Graphics.DrawString(output, printFont, Brushes.Black, 0, 0)
+        printFont.Dispose()
 
     End Sub
 

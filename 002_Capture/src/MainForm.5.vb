@@ -224,7 +224,10 @@ Partial Public Class MainForm
             Application.DoEvents()
             Button1.Focus()
         Catch ex As Exception
-
+            ' A failed save leaves still mode, hides the panel and tells the user.
+            AxltmmCaptureCtrl1.StopCapture()
+            PanelQuick.Hide()
+            MessageBox.Show("저장에 실패하였습니다. 하드디스크 용량을 체크해보세요.", "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
@@ -267,7 +270,9 @@ Partial Public Class MainForm
             Button1.Focus()
 
         Catch ex As Exception
-
+            ' A failed save leaves still mode and tells the user.
+            AxltmmCaptureCtrl1.StopCapture()
+            MessageBox.Show("저장에 실패하였습니다. 하드디스크 용량을 체크해보세요.", "UF-10 Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 

@@ -264,7 +264,7 @@ Partial Public Class MainForm
         ' selected last.
         TALDANEXModule.etLib2_SelectI2cBus(2, 0)
 
-        TALDANEXModule.etLib2_I2cRead(I2cAddr, SubAddrLen, pSubAddr, DataLen, pValue)
+        Return TALDANEXModule.etLib2_I2cRead(I2cAddr, SubAddrLen, pSubAddr, DataLen, pValue)
 
     End Function
 

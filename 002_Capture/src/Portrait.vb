@@ -95,9 +95,9 @@ Public Class Portrait
             Or FakePictureRate = 3 Or FakePictureRate = 4 Then
             btnOK.Enabled = True
         Else
-            ' MaxLength is 1, so each size is a single digit, and height must be greater than
-            ' width before OK is enabled.
-            If FakeTextHeight > FakeTextWidht Then
+            ' MaxLength is 1, so each size is a single digit, and width must be at least 1 and
+            ' height greater than width before OK is enabled.
+            If FakeTextHeight > FakeTextWidht And FakeTextWidht > 0 Then
                 ' Both boxes are tested because emptying a box leaves its Fake size at the last
                 ' value.
                 If RadTextWidth.Text = "" Or RadTextHeight.Text = "" Then

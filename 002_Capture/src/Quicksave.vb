@@ -36,8 +36,7 @@ Public Class Quicksave
             Radhigh.Checked = False
         End If
         txtSnapFileName.Text = TALDANEXModule.strKeypath
-        ' Only Browse changes FakeQuickPath after this, so text typed into the box only affects
-        ' whether OK is enabled.
+        ' After this, a path typed into the box or chosen with Browse becomes FakeQuickPath.
         FakeQuickPath = txtSnapFileName.Text
         CheckOKButton()
     End Sub
@@ -83,6 +82,7 @@ ErrorHandler:
     End Sub
 
     Private Sub txtSnapFileName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSnapFileName.TextChanged
+        FakeQuickPath = txtSnapFileName.Text
         CheckOKButton()
     End Sub
 

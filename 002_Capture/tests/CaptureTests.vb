@@ -29,6 +29,19 @@ Public Class CaptureTests
         Assert.True(Main.ClipIndex)
     End Sub
 
+    ''' <summary>
+    ''' With no camera selected there is no picture to take: the error box shows, and F11, on the
+    ''' main window and on the mini control, is ready again.
+    ''' </summary>
+    <Fact>
+    Public Sub AFailedClipboardGrabWarnsAndLeavesF11Ready()
+        Main.AxltmmCaptureCtrl1.VideoDevices.Selection = -1
+        For Each window As Form In {Main, Main.tmpRef}
+            Assert.NotNull(Answer("OK", Sub() Press(window, Keys.F11)))
+            Assert.True(Main.ClipIndex)
+        Next
+    End Sub
+
     <Fact>
     Public Sub QuickSaveWritesAJpegNamedByTheTimeAtTheSetQualityAndPausesTheButtons()
         TALDANEXModule.SnapshotQual = 90
@@ -66,6 +79,23 @@ Public Class CaptureTests
         Main.SaveFileDialog1.FilterIndex = 1
         Answer("Cancel", Sub() Press(Main, Keys.F7))
         Assert.False(IO.File.Exists(cancelled))
+    End Sub
+
+    ''' <summary>
+    ''' A quick save into a folder that cannot be made, and a still into /proc, where no file can be
+    ''' written: each save path warns, and the quick-save panel goes away.
+    ''' </summary>
+    <Fact>
+    Public Sub ASaveThatFailsWarnsAndHidesTheQuickSavePanel()
+        TALDANEXModule.strKeypath = "/proc/no-such-folder"
+        For Each quick As Action In {Sub() Main.RbeSnap.PerformClick(), Sub() Press(Main, Keys.F6)}
+            Assert.Equal("UF-10 Error", Answer("OK", quick))
+            Assert.False(Main.PanelQuick.Visible)
+        Next
+        Main.SaveFileDialog1.FileName = "/proc/still.jpg"
+        For Each still As Action In {Sub() Main.RbeStill.PerformClick(), Sub() Press(Main, Keys.F7), Sub() Main.StillImageTToolStripMenuItem.PerformClick()}
+            Assert.Equal("UF-10 Error", Answer("OK", Sub() Answer("Save", still)))
+        Next
     End Sub
 
     <Fact>
@@ -118,11 +148,30 @@ Public Class CaptureTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Record and auto capture into a folder that cannot be written, then with no camera selected:
+    ''' each warns and leaves the program as Stop does, ready to record again.
+    ''' </summary>
     <Fact>
-    Public Sub RecordIntoAFolderThatCannotBeWrittenWarns()
+    Public Sub ARecordingThatCannotStartWarnsAndIsUndone()
         TALDANEXModule.strFolderPath = "/proc/no-such-folder"
-        Assert.Equal("UF-10 Error", Answer("OK", Sub() Press(Main, Keys.F8)))
-        Assert.False(Main.RbStop1.Enabled)
+        For attempt = 1 To 4
+            If attempt = 3 Then
+                TALDANEXModule.strFolderPath = CaptureFolder
+                Main.AxltmmCaptureCtrl1.VideoDevices.Selection = -1
+            End If
+            If attempt Mod 2 = 1 Then
+                Assert.Equal("UF-10 Error", Answer("OK", Sub() Press(Main, Keys.F8)))
+            Else
+                Answer("OK", Sub() Answer("OK", Sub() Main.AutoCapToolStripMenuItem.PerformClick()))
+            End If
+            Assert.False(TALDANEXModule.g_Recording)
+            Assert.False(Main.RecordTimer.Enabled)
+            Assert.False(Main.RbStop1.Enabled)
+            Assert.True(Main.RbRecord1.Enabled)
+            Assert.Equal(Color.Black, Main.lbFramerate.ForeColor)
+            Assert.True(Main.AxltmmCaptureCtrl1.Visible)
+        Next
     End Sub
 
     ''' <summary>

@@ -47,19 +47,19 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub QuickSaveOptionsNeedAPathAndKeepTheQuality()
-        Dim okWithoutPath = True
+    Public Sub QuickSaveOptionsNeedAPathAndKeepTheTypedPathAndTheQuality()
+        Dim okWithoutPath = True, typed = IO.Path.Combine(Work, "typed")
         Answer("OK", Sub() Main.RbOption.PerformClick(),
                Sub(dialog)
                    Dim options = CType(dialog, Quicksave)
                    options.txtSnapFileName.Text = ""
                    okWithoutPath = options.BtnOK.Enabled
-                   options.txtSnapFileName.Text = QuickFolder
+                   options.txtSnapFileName.Text = typed
                    options.Radhigh.Checked = True
                End Sub)
         Assert.False(okWithoutPath)
         Assert.Equal(5, TALDANEXModule.SnapshotQual)
-        Assert.Equal(QuickFolder, TALDANEXModule.strKeypath)
+        Assert.Equal(typed, TALDANEXModule.strKeypath)
     End Sub
 
     <Fact>
