@@ -35,7 +35,7 @@ Public Class MControl
         If TALDANEXModule.ControlIndex = False Then Me.Show() Else Me.Hide()
     End Sub
 
-    Public Sub MainCotrolShowNormal()
+    Public Sub MainControlShowNormal()
         Me.Hide()
         Me.Width = 163
         Me.Height = 119
@@ -64,7 +64,7 @@ Public Class MControl
         If TALDANEXModule.ControlIndex = False Then Me.Show() Else Me.Hide()
     End Sub
 
-    Public Sub MiniContorlChange()
+    Public Sub MiniControlChange()
         ' This larger size differs from the 163 x 119 used by the other show methods.
         Me.Width = 166
         Me.Height = 172
@@ -142,10 +142,10 @@ Public Class MControl
             End If
         End If
         If e.KeyCode = Keys.Escape Then
-            ' The timer is stopped first so it cannot fire while Escgogo runs.
+            ' The timer is stopped first so it cannot fire while ExitFullScreen runs.
             myParentForm.ControlTimer.Enabled = False
-            myParentForm.Escgogo()
-            MainCotrolShowNormal()
+            myParentForm.ExitFullScreen()
+            MainControlShowNormal()
         End If
     End Sub
 
@@ -159,8 +159,8 @@ Public Class MControl
 
     Private Sub btnESCMini_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnESCMini.Click
         myParentForm.ControlTimer.Enabled = False
-        myParentForm.Escgogo()
-        MainCotrolShowNormal()
+        myParentForm.ExitFullScreen()
+        MainControlShowNormal()
     End Sub
 
     Private Sub BtnMiniMini_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnMiniMini.Click

@@ -133,9 +133,9 @@ Partial Public Class MainForm
 
             ' The mini control sits at the top edge, 166 pixels in from the right edge of the
             ' screen.
-            tmpRef.Left = Me.Bounds.Right - 166
-            tmpRef.Top = Me.Bounds.Top
-            tmpRef.MiniControlShow()
+            MiniControl.Left = Me.Bounds.Right - 166
+            MiniControl.Top = Me.Bounds.Top
+            MiniControl.MiniControlShow()
 
             If g_Recording Then
                 PlRecording.Left = AxltmmCaptureCtrl1.Left + 36
@@ -151,7 +151,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Sub Escgogo()
+    Sub ExitFullScreen()
 
         If g_FullMode Then
 
@@ -374,8 +374,8 @@ Partial Public Class MainForm
                         lbFramerate.Width = 45
                         lbFramerate.ForeColor = Color.RoyalBlue
                         lbFramerate.Text = FrameRateNumber.ToString("0") + "FPS"
-                        tmpRef.lbFramerate.Text = FrameRateNumber.ToString("0") + "FPS"
-                        tmpRef.lbFramerate.ForeColor = Color.RoyalBlue
+                        MiniControl.lbFramerate.Text = FrameRateNumber.ToString("0") + "FPS"
+                        MiniControl.lbFramerate.ForeColor = Color.RoyalBlue
                         iResults = AxltmmCaptureCtrl1.AudioDevices.Count
                         If iResults > 0 Then
                             For k = 0 To iResults - 1
@@ -401,8 +401,8 @@ Partial Public Class MainForm
                         lbFramerate.Width = 45
                         lbFramerate.ForeColor = Color.RoyalBlue
                         lbFramerate.Text = FrameRateNumber.ToString("0") + "FPS"
-                        tmpRef.lbFramerate.Text = FrameRateNumber.ToString("0") + "FPS"
-                        tmpRef.lbFramerate.ForeColor = Color.RoyalBlue
+                        MiniControl.lbFramerate.Text = FrameRateNumber.ToString("0") + "FPS"
+                        MiniControl.lbFramerate.ForeColor = Color.RoyalBlue
                         ' Without audio, stream 0 is the master stream and DoCapture gets 2.
                         AxltmmCaptureCtrl1.MasterStream = 0
                         DoCapture(2)

@@ -16,8 +16,8 @@ Partial Public Class MainForm
 
     Public Sub CaptureStopButton()
 
-        ' Once recording has stopped, Stop is the only action left disabled, and tmpRef is told to
-        ' show the same state.
+        ' Once recording has stopped, Stop is the only action left disabled, and MiniControl is
+        ' told to show the same state.
         StopAVISToolStripMenuItem.Enabled = False    'Stop
         RbStop1.Enabled = False
 
@@ -32,7 +32,7 @@ Partial Public Class MainForm
         InputVGA30Tool.Enabled = True
         CaptureOptionCToolStripMenuItem.Enabled = True
         OptionOToolStripMenuItem.Enabled = True
-        QuickSaveOptopmQToolStripMenuItem.Enabled = True
+        QuickSaveOptionQToolStripMenuItem.Enabled = True
         PortraitOptionPToolStripMenuItem.Enabled = True
         AboutTALDANEX8ToolStripMenuItem.Enabled = True
         RBVGA2.Enabled = True
@@ -42,7 +42,7 @@ Partial Public Class MainForm
         RbOption.Enabled = True
         RbRecord1.Enabled = True
         RadSetting.Enabled = True
-        tmpRef.Stopbutton()
+        MiniControl.Stopbutton()
     End Sub
 
     Public Sub QuickSaveEnable()
@@ -68,7 +68,7 @@ Partial Public Class MainForm
             RbRecord1.Enabled = False
         End If
 
-        tmpRef.Stopbutton()
+        MiniControl.Stopbutton()
 
     End Sub
 
@@ -82,7 +82,7 @@ Partial Public Class MainForm
         RbeStill.Enabled = False
         RbOption.Enabled = False
         RbRecord1.Enabled = False
-        tmpRef.RecordButton()
+        MiniControl.RecordButton()
 
     End Sub
 
@@ -114,15 +114,15 @@ Partial Public Class MainForm
         End If
 
 
-        ' The same text goes to the label on this form and to the one on tmpRef, so both show the
-        ' same time.
+        ' The same text goes to the label on this form and to the one on MiniControl, so both show
+        ' the same time.
         Dim myString As String = Timehour.ToString("00") & " : " & Timemin.ToString("00") & " : " & Timesec.ToString("00")
         Dim fullString As String = Timehour.ToString("00") & ":" & Timemin.ToString("00") & ":" & Timesec.ToString("00")
 
         lbStatusStrip.Text = myString
-        tmpRef.lbStatusStrip.Text = myString
+        MiniControl.lbStatusStrip.Text = myString
         lbStatusStrip.ForeColor = Color.Blue
-        tmpRef.lbStatusStrip.ForeColor = Color.Blue
+        MiniControl.lbStatusStrip.ForeColor = Color.Blue
         Time += 1
         ' Seconds come from the running tick count rather than being incremented, so they never
         ' pass 59.
@@ -411,14 +411,14 @@ Partial Public Class MainForm
     End Sub
 
     Public Sub ControlHide()
-        ' controlF3 tracks whether tmpRef is shown, and ControlShow and ControlHide are the places
-        ' that keep the two in step.
-        tmpRef.Hide()
+        ' controlF3 tracks whether MiniControl is shown, and ControlShow and ControlHide are the
+        ' places that keep the two in step.
+        MiniControl.Hide()
         TALDANEXModule.controlF3 = False
     End Sub
 
     Public Sub ControlShow()
-        tmpRef.Show()
+        MiniControl.Show()
         TALDANEXModule.controlF3 = True
     End Sub
 

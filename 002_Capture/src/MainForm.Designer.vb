@@ -33,7 +33,7 @@ Partial Class MainForm
         Me.MenuPanel = New System.Windows.Forms.ToolStripMenuItem()
         Me.OptionOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CaptureOptionCToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.QuickSaveOptopmQToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.QuickSaveOptionQToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PortraitOptionPToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HidePlOption = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpHToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -223,7 +223,7 @@ Partial Class MainForm
         '
         'OptionOToolStripMenuItem
         '
-        Me.OptionOToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CaptureOptionCToolStripMenuItem, Me.QuickSaveOptopmQToolStripMenuItem, Me.PortraitOptionPToolStripMenuItem, Me.HidePlOption})
+        Me.OptionOToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CaptureOptionCToolStripMenuItem, Me.QuickSaveOptionQToolStripMenuItem, Me.PortraitOptionPToolStripMenuItem, Me.HidePlOption})
         Me.OptionOToolStripMenuItem.Name = "OptionOToolStripMenuItem"
         Me.OptionOToolStripMenuItem.Text = "Option(&O)"
         '
@@ -232,10 +232,10 @@ Partial Class MainForm
         Me.CaptureOptionCToolStripMenuItem.Name = "CaptureOptionCToolStripMenuItem"
         Me.CaptureOptionCToolStripMenuItem.Text = "Capture Option(&C)"
         '
-        'QuickSaveOptopmQToolStripMenuItem
+        'QuickSaveOptionQToolStripMenuItem
         '
-        Me.QuickSaveOptopmQToolStripMenuItem.Name = "QuickSaveOptopmQToolStripMenuItem"
-        Me.QuickSaveOptopmQToolStripMenuItem.Text = "QuickSave Option(&Q)"
+        Me.QuickSaveOptionQToolStripMenuItem.Name = "QuickSaveOptionQToolStripMenuItem"
+        Me.QuickSaveOptionQToolStripMenuItem.Text = "QuickSave Option(&Q)"
         '
         'PortraitOptionPToolStripMenuItem
         '
@@ -621,7 +621,7 @@ Partial Class MainForm
     Friend WithEvents InputVGA30Tool As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OptionOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CaptureOptionCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents QuickSaveOptopmQToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QuickSaveOptionQToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PortraitOptionPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HelpHToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutTALDANEX8ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

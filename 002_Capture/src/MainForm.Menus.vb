@@ -78,18 +78,18 @@ Partial Public Class MainForm
                 lbResolution.Text = "SXGA"
                 lbFramerate.Text = "15FPS"
 
-                Dim ocp As LTMMLib.IltmmCaptureSizes
-                ocp = AxltmmCaptureCtrl1.VideoCaptureSizes
+                Dim inputSizes As LTMMLib.IltmmCaptureSizes
+                inputSizes = AxltmmCaptureCtrl1.VideoCaptureSizes
 
-                Dim harur As Integer
-                Dim minjun As Integer
-                minjun = ocp.Count
+                Dim ii As Integer
+                Dim cnt As Integer
+                cnt = inputSizes.Count
 
-                For harur = 0 To minjun - 1
+                For ii = 0 To cnt - 1
 
                     ' This branch relies on capture size index 1 being the SXGA entry. The VGA
                     ' branch uses index 0.
-                    ocp.Item(1).Selected = True
+                    inputSizes.Item(1).Selected = True
                 Next
 
                 FifteenDisplay()
@@ -103,16 +103,16 @@ Partial Public Class MainForm
                 lbResolution.Text = "VGA"
                 lbFramerate.Text = "30FPS"
 
-                Dim ocp As LTMMLib.IltmmCaptureSizes
-                ocp = AxltmmCaptureCtrl1.VideoCaptureSizes
+                Dim inputSizes As LTMMLib.IltmmCaptureSizes
+                inputSizes = AxltmmCaptureCtrl1.VideoCaptureSizes
 
-                Dim harur As Integer
-                Dim minjun As Integer
-                minjun = ocp.Count
+                Dim ii As Integer
+                Dim cnt As Integer
+                cnt = inputSizes.Count
 
-                For harur = 0 To minjun - 1
+                For ii = 0 To cnt - 1
 
-                    ocp.Item(0).Selected = True
+                    inputSizes.Item(0).Selected = True
                 Next
 
                 ThirtyDisplay()
@@ -147,20 +147,20 @@ Partial Public Class MainForm
         AxltmmCaptureCtrl1.LeaveEdit()
         AxltmmCaptureCtrl1.Show()
         SplashScreen1.Close()
-        Me.AddOwnedForm(tmpRef)
-        demoThread = New Thread(AddressOf tmpRef.ThreadProcSafe) With {.IsBackground = True}
+        Me.AddOwnedForm(MiniControl)
+        demoThread = New Thread(AddressOf MiniControl.ThreadProcSafe) With {.IsBackground = True}
         demoThread.Start()
 
         ' "/" divides as Double and the result is rounded when stored into the Integer Left. For
         ' example, with a width of 1365: 682.5 + 343 = 1025.5, which is stored as 1026.
-        tmpRef.Left = g_PrimaryWidth / 2 + 343
-        tmpRef.Top = g_PrimaryHeight / 2 - 300
+        MiniControl.Left = g_PrimaryWidth / 2 + 343
+        MiniControl.Top = g_PrimaryHeight / 2 - 300
 
         ' The starting position of the mini control is recorded in TALDANEXModule.
-        TALDANEXModule.MiniControlLeft = tmpRef.Left
-        TALDANEXModule.MiniControlTop = tmpRef.Top
+        TALDANEXModule.MiniControlLeft = MiniControl.Left
+        TALDANEXModule.MiniControlTop = MiniControl.Top
 
-        tmpRef.Hide()
+        MiniControl.Hide()
     End Sub
 
 
@@ -185,11 +185,11 @@ Partial Public Class MainForm
         AxltmmCaptureCtrl1.VideoDevices.Refresh()
 
 
-        Dim security As Integer
-        security = AxltmmCaptureCtrl1.VideoDevices.Count
+        Dim videoCount As Integer
+        videoCount = AxltmmCaptureCtrl1.VideoDevices.Count
 
-        If security > 0 Then
-            For a = 0 To security - 1
+        If videoCount > 0 Then
+            For a = 0 To videoCount - 1
                 VdeviceString = (AxltmmCaptureCtrl1.VideoDevices.Item(a).FriendlyName)
 
                 ' A friendly-name match wins, and the vid/pid pass below is skipped. If nothing
@@ -212,8 +212,8 @@ Partial Public Class MainForm
         Dim PIDindex As Integer
         Dim b As Integer
 
-        If security > 0 Then
-            For a = 0 To security - 1
+        If videoCount > 0 Then
+            For a = 0 To videoCount - 1
                 usbstring = AxltmmCaptureCtrl1.VideoDevices.Item(a).Name
 
                 ' Names carry "vid_XXXX" and "pid_XXXX", and each Substring takes the four
@@ -395,15 +395,15 @@ Partial Public Class MainForm
 
         Dim target As String
         Dim position As Integer
-        Dim builddedd As String
+        Dim streamType As String
 
         Try
 
-            builddedd = AxltmmCaptureCtrl1.VideoCaptureStreamType
+            streamType = AxltmmCaptureCtrl1.VideoCaptureStreamType
 
             ' The stream type is compared as an exact string. Any other value, or an exception,
             ' leaves the AVI target in place.
-            If builddedd = "{E436EB83-524F-11CE-9F53-0020AF0BA770}" Then
+            If streamType = "{E436EB83-524F-11CE-9F53-0020AF0BA770}" Then
 
                 target = AxltmmCaptureCtrl1.TargetFile
                 ' Everything after the last dot is replaced. For example, "clip.avi" becomes
@@ -527,7 +527,7 @@ ERROR_HANDLER:
     Private Sub StillImageTToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StillImageTToolStripMenuItem.Click
         SaveFileDialog1.Filter = "JPEG (*.jpg)|*.jpg |Window BMP (*.bmp)|*.bmp"
 
-        Dim formatt As Integer
+        Dim stillFormat As Integer
         Dim savequality As Integer
 
 
@@ -541,16 +541,16 @@ ERROR_HANDLER:
             ' FilterIndex is 1-based. 2 is BMP (format 0, quality ignored), and anything else is
             ' JPEG at quality 90.
             If SaveFileDialog1.FilterIndex = 2 Then
-                formatt = 0
+                stillFormat = 0
                 savequality = 0
             Else
-                formatt = 2
+                stillFormat = 2
                 savequality = 90
             End If
 
             AxltmmCaptureCtrl1.StartCapture(6)
 
-            AxltmmCaptureCtrl1.SaveStillBitmap(SaveFileDialog1.FileName, formatt, savequality, 0, 5000)
+            AxltmmCaptureCtrl1.SaveStillBitmap(SaveFileDialog1.FileName, stillFormat, savequality, 0, 5000)
             AxltmmCaptureCtrl1.StopCapture()
             TALDANEXModule.g_Recording = False
 
@@ -616,8 +616,8 @@ ERROR_HANDLER:
             ' 15 below.
             lbFramerate.Text = TALDANEXModule.FrameRateNumber.ToString("15") & "FPS"
 
-            tmpRef.lbFramerate.Text = TALDANEXModule.FrameRateNumber.ToString("15") & "FPS"
-            tmpRef.lbFramerate.ForeColor = Color.RoyalBlue
+            MiniControl.lbFramerate.Text = TALDANEXModule.FrameRateNumber.ToString("15") & "FPS"
+            MiniControl.lbFramerate.ForeColor = Color.RoyalBlue
 
 
             AxltmmCaptureCtrl1.TargetFile = TALDANEXModule.strFolderPath & "\UF10TL_" & FileName & ".avi"

@@ -24,7 +24,7 @@ Partial Public Class MainForm
             Call CaptureStopButton()
 
             lbStatusStrip.ForeColor = Color.Black
-            tmpRef.lbStatusStrip.ForeColor = Color.Black
+            MiniControl.lbStatusStrip.ForeColor = Color.Black
 
             ' Puts back the preview rate for the current resolution: Resolution True gives 15 fps,
             ' False gives 30 fps.
@@ -190,10 +190,10 @@ Partial Public Class MainForm
 
 
         If e.KeyCode = Keys.Escape Then
-            ' The control timer is switched off before Escgogo runs.
+            ' The control timer is switched off before ExitFullScreen runs.
             ControlTimer.Enabled = False
-            Call Escgogo()
-            tmpRef.MainCotrolShowNormal()
+            Call ExitFullScreen()
+            MiniControl.MainControlShowNormal()
         End If
 
 
@@ -434,7 +434,7 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Sets the capture rate and updates the frame label on both this form and tmpRef.
+    ''' Sets the capture rate and updates the frame label on both this form and MiniControl.
     ''' </summary>
     Sub ThirtyDisplay()
 
@@ -443,8 +443,8 @@ Partial Public Class MainForm
 
         lbFramerate.ForeColor = Color.Black
         lbFramerate.Text = "30FPS"
-        tmpRef.lbFramerate.Text = "30FPS"
-        tmpRef.lbFramerate.ForeColor = Color.Black
+        MiniControl.lbFramerate.Text = "30FPS"
+        MiniControl.lbFramerate.ForeColor = Color.Black
 
     End Sub
 
@@ -454,8 +454,8 @@ Partial Public Class MainForm
 
         lbFramerate.ForeColor = Color.Black
         lbFramerate.Text = "15FPS"
-        tmpRef.lbFramerate.Text = "15FPS"
-        tmpRef.lbFramerate.ForeColor = Color.Black
+        MiniControl.lbFramerate.Text = "15FPS"
+        MiniControl.lbFramerate.ForeColor = Color.Black
 
     End Sub
     ''' <summary>

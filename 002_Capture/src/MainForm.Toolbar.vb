@@ -129,8 +129,8 @@ Partial Public Class MainForm
 
             Me.lbResolution.Text = "SXGA"
             Me.lbFramerate.Text = "15FPS"
-            ' tmpRef carries its own copy of the frame-rate label, so both must be updated.
-            tmpRef.lbFramerate.Text = "15FPS"
+            ' MiniControl carries its own copy of the frame-rate label, so both must be updated.
+            MiniControl.lbFramerate.Text = "15FPS"
             ' Setting Dock to None and back to Fill makes the control lay itself out again after
             ' the size change.
             Me.AxltmmCaptureCtrl1.Dock = DockStyle.None
@@ -149,7 +149,7 @@ Partial Public Class MainForm
 
             Me.lbResolution.Text = "VGA"
             Me.lbFramerate.Text = "30FPS"
-            tmpRef.lbFramerate.Text = "30FPS"
+            MiniControl.lbFramerate.Text = "30FPS"
             Me.AxltmmCaptureCtrl1.Dock = DockStyle.None
             Me.AxltmmCaptureCtrl1.Dock = DockStyle.Fill
         Else
@@ -162,7 +162,7 @@ Partial Public Class MainForm
         FormRecord.ShowDialog()
     End Sub
 
-    Private Sub QuickSaveOptopmQToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles QuickSaveOptopmQToolStripMenuItem.Click
+    Private Sub QuickSaveOptionQToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles QuickSaveOptionQToolStripMenuItem.Click
         Quicksave.ShowDialog()
     End Sub
     Private Sub PortraitOptionPToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PortraitOptionPToolStripMenuItem.Click
@@ -200,11 +200,11 @@ Partial Public Class MainForm
 
         Try
 
-            Dim Bitmap As String
-            Bitmap = ".jpg"
+            Dim extension As String
+            extension = ".jpg"
             ' The name is a four-digit year and two-digit month, day, hour, minute and second, 14
             ' digits plus ".jpg". Two snapshots within one second get the same name.
-            cLocalTime = stLocalTime.wYear.ToString("0000") & stLocalTime.wMonth.ToString("00") & stLocalTime.wDay.ToString("00") + stLocalTime.wHour.ToString("00") + stLocalTime.wMinute.ToString("00") + stLocalTime.wSecond.ToString("00") + Bitmap
+            cLocalTime = stLocalTime.wYear.ToString("0000") & stLocalTime.wMonth.ToString("00") & stLocalTime.wDay.ToString("00") + stLocalTime.wHour.ToString("00") + stLocalTime.wMinute.ToString("00") + stLocalTime.wSecond.ToString("00") + extension
             FileName = TALDANEXModule.strKeypath & "\\" & cLocalTime
 
             ' The snapshot folder is created on demand because the configured path may not exist
@@ -331,21 +331,21 @@ Partial Public Class MainForm
         If bCompleted = False Then
 
             Me.lbFramerate.Text = (TALDANEXModule.FrameRateNumber.ToString("0") + "FPS")
-            tmpRef.lbFramerate.Text = (TALDANEXModule.FrameRateNumber.ToString("0") + "FPS")
+            MiniControl.lbFramerate.Text = (TALDANEXModule.FrameRateNumber.ToString("0") + "FPS")
             Me.lbFramerate.ForeColor = Color.RoyalBlue
-            tmpRef.lbFramerate.ForeColor = Color.RoyalBlue
+            MiniControl.lbFramerate.ForeColor = Color.RoyalBlue
             Dim sTime As String
             Dim sTime2 As String
             ' Example: Timehour 1, Timemin 5, Timesec 9 give "01 : 05 : 09".
             sTime2 = Timehour.ToString("00") + " : " + Timemin.ToString("00") + " : " + Timesec.ToString("00")
             sTime = Timehour.ToString("00") + ":" + Timemin.ToString("00") + ":" + Timesec.ToString("00")
             Me.lbStatusStrip.Text = (sTime2)
-            tmpRef.lbStatusStrip.Text = (sTime2)
+            MiniControl.lbStatusStrip.Text = (sTime2)
             Me.lbStatusStrip.ForeColor = Color.Blue
-            tmpRef.lbStatusStrip.ForeColor = Color.Blue
+            MiniControl.lbStatusStrip.ForeColor = Color.Blue
         Else
             Me.lbStatusStrip.ForeColor = Color.Black
-            tmpRef.lbStatusStrip.ForeColor = Color.Black
+            MiniControl.lbStatusStrip.ForeColor = Color.Black
 
         End If
 
@@ -366,7 +366,7 @@ Partial Public Class MainForm
 
 
         Me.lbStatusStrip.ForeColor = Color.Black
-        tmpRef.lbStatusStrip.ForeColor = Color.Black
+        MiniControl.lbStatusStrip.ForeColor = Color.Black
         ' The status display follows the active resolution: FifteenDisplay for SXGA, ThirtyDisplay
         ' for VGA.
         If Resolution = True Then
@@ -521,7 +521,7 @@ Partial Public Class MainForm
 
             Me.lbResolution.Text = "VGA"
             Me.lbFramerate.Text = "30FPS"
-            tmpRef.lbFramerate.Text = "30FPS"
+            MiniControl.lbFramerate.Text = "30FPS"
             Me.AxltmmCaptureCtrl1.Dock = DockStyle.None
             Me.AxltmmCaptureCtrl1.Dock = DockStyle.Fill
             Button1.Focus()
@@ -541,7 +541,7 @@ Partial Public Class MainForm
 
             Me.lbResolution.Text = "SXGA"
             Me.lbFramerate.Text = "15FPS"
-            tmpRef.lbFramerate.Text = "15FPS"
+            MiniControl.lbFramerate.Text = "15FPS"
             Me.AxltmmCaptureCtrl1.Dock = DockStyle.None
             Me.AxltmmCaptureCtrl1.Dock = DockStyle.Fill
             Button1.Focus()
@@ -576,8 +576,8 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' While recording, only the stop controls stay enabled. tmpRef gets the same change through
-    ''' RecordButton.
+    ''' While recording, only the stop controls stay enabled. MiniControl gets the same change
+    ''' through RecordButton.
     ''' </summary>
     Public Sub CaptureButton()
         StopAVISToolStripMenuItem.Enabled = True
@@ -592,7 +592,7 @@ Partial Public Class MainForm
         InputSXGA15Tool.Enabled = False
         InputVGA30Tool.Enabled = False
         CaptureOptionCToolStripMenuItem.Enabled = False
-        QuickSaveOptopmQToolStripMenuItem.Enabled = False
+        QuickSaveOptionQToolStripMenuItem.Enabled = False
         PortraitOptionPToolStripMenuItem.Enabled = False
         AboutTALDANEX8ToolStripMenuItem.Enabled = False
         RBVGA2.Enabled = False
@@ -603,7 +603,7 @@ Partial Public Class MainForm
         RbRecord1.Enabled = False
         RadSetting.Enabled = False
 
-        tmpRef.RecordButton()
+        MiniControl.RecordButton()
     End Sub
 
 End Class

@@ -97,7 +97,7 @@ Partial Public Class MainForm
     ''' InitializeComponent has created any controls. Every designer field is still Nothing at that
     ''' point.
     ''' </summary>
-    Public tmpRef As New MControl(Me)
+    Public MiniControl As New MControl(Me)
 
     Public RecordFrame As Integer
     Public RecordMJPG As Integer

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class Portrait
     Public FakePictureRate As Integer, FakeLeftSXGA As Long, FakeRightSXGA As Long, FakeLeftVGA As Long
-    Public FakeRightVGA As Long, FakeTextWidht As Long, FakeTextHeight As Long
+    Public FakeRightVGA As Long, FakeTextWidth As Long, FakeTextHeight As Long
 
     Private Sub Portrait_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '사이즈
@@ -66,7 +66,7 @@ Public Class Portrait
             End If
             RadTextWidth.Text = inputText
             If RadTextWidth.Text <> "" Then
-                FakeTextWidht = CLng(RadTextWidth.Text)
+                FakeTextWidth = CLng(RadTextWidth.Text)
             End If
         End While
         Call CheckOKButton()
@@ -97,7 +97,7 @@ Public Class Portrait
         Else
             ' MaxLength is 1, so each size is a single digit, and width must be at least 1 and
             ' height greater than width before OK is enabled.
-            If FakeTextHeight > FakeTextWidht And FakeTextWidht > 0 Then
+            If FakeTextHeight > FakeTextWidth And FakeTextWidth > 0 Then
                 ' Both boxes are tested because emptying a box leaves its Fake size at the last
                 ' value.
                 If RadTextWidth.Text = "" Or RadTextHeight.Text = "" Then
@@ -126,7 +126,7 @@ Public Class Portrait
         TALDANEXModule.PortraitRightSXGA = FakeRightSXGA
         TALDANEXModule.PortraitLeftVGA = FakeLeftVGA
         TALDANEXModule.PortraitRightVGA = FakeRightVGA
-        TALDANEXModule.PortTextWidth = FakeTextWidht
+        TALDANEXModule.PortTextWidth = FakeTextWidth
         TALDANEXModule.PortTextHeight = FakeTextHeight
         If TALDANEXModule.PictureRate = 5 Then
             ' Crop width is the full frame height scaled by width/height, centred in the frame.

@@ -36,7 +36,7 @@ Public Class CaptureTests
     <Fact>
     Public Sub AFailedClipboardGrabWarnsAndLeavesF11Ready()
         Main.AxltmmCaptureCtrl1.VideoDevices.Selection = -1
-        For Each window As Form In {Main, Main.tmpRef}
+        For Each window As Form In {Main, Main.MiniControl}
             Assert.NotNull(Answer("OK", Sub() Press(window, Keys.F11)))
             Assert.True(Main.ClipIndex)
         Next
@@ -106,7 +106,7 @@ Public Class CaptureTests
         Assert.True(Main.RbStop1.Enabled)
         Assert.True(Main.AxltmmCaptureCtrl1.AudioDevices.Item(0).Selected)
         Assert.True(PumpUntil(Function() Main.lbStatusStrip.Text = "00 : 00 : 01", 5000))
-        Assert.Equal("00 : 00 : 01", Main.tmpRef.lbStatusStrip.Text)
+        Assert.Equal("00 : 00 : 01", Main.MiniControl.lbStatusStrip.Text)
         Press(Main, Keys.F9)
         Dim seconds = clock.Elapsed.TotalSeconds
 
@@ -129,7 +129,7 @@ Public Class CaptureTests
         Assert.Equal("00 : 59 : 59", Main.lbStatusStrip.Text)
         CallHidden(GetType(Windows.Forms.Timer), "OnTick", Main.RecordTimer, EventArgs.Empty)
         Assert.Equal("01 : 00 : 00", Main.lbStatusStrip.Text)
-        Assert.Equal("01 : 00 : 00", Main.tmpRef.lbStatusStrip.Text)
+        Assert.Equal("01 : 00 : 00", Main.MiniControl.lbStatusStrip.Text)
     End Sub
 
     ''' <summary>

@@ -36,7 +36,7 @@ Public Class ViewTests
             (Sub() Main.btn100.PerformClick(), 2, 1),
             (Sub() Main.FitToWindowTToolStripMenuItem.PerformClick(), 0, 2),
             (Sub() Main.btnStretch.PerformClick(), 1, 3),
-            (Sub() Press(Main.tmpRef, Keys.F2), 2, 1)}
+            (Sub() Press(Main.MiniControl, Keys.F2), 2, 1)}
         For Each view In views
             view.Go()
             Assert.Equal(view.Mode, CInt(Video.VideoWindowSizeMode))
@@ -51,23 +51,23 @@ Public Class ViewTests
         Press(Main, Keys.F5)
         Assert.Equal(FormBorderStyle.None, Main.FormBorderStyle)
         Assert.Equal(Screen.FromControl(Main).Bounds.Size, Video.Size)
-        Assert.True(Main.tmpRef.Visible)
-        Assert.True(PumpUntil(Function() Not Main.tmpRef.Visible, 3000))
+        Assert.True(Main.MiniControl.Visible)
+        Assert.True(PumpUntil(Function() Not Main.MiniControl.Visible, 3000))
 
         CallHidden(GetType(Control), "OnMouseMove", Video, New MouseEventArgs(MouseButtons.None, 0, Main.XPosi + 9, Main.YPosi + 9, 0))
-        Assert.True(Main.tmpRef.Visible)
+        Assert.True(Main.MiniControl.Visible)
 
-        Main.tmpRef.BtnRecordMini.PerformClick()
+        Main.MiniControl.BtnRecordMini.PerformClick()
         Dim seen As New HashSet(Of Boolean)
         PumpUntil(Function() seen.Add(Main.PlRecording.Visible) AndAlso seen.Count = 2, 3000)
         Assert.Equal(2, seen.Count)
-        Main.tmpRef.btnStopMini.PerformClick()
+        Main.MiniControl.btnStopMini.PerformClick()
         Assert.False(TALDANEXModule.g_Recording)
 
-        Press(Main.tmpRef, Keys.Escape)
+        Press(Main.MiniControl, Keys.Escape)
         Assert.Equal(FormBorderStyle.Sizable, Main.FormBorderStyle)
         Assert.Equal(DockStyle.Fill, Video.Dock)
-        Assert.False(Main.tmpRef.Visible)
+        Assert.False(Main.MiniControl.Visible)
         Assert.True(Main.MenuStrip1.Visible)
     End Sub
 
