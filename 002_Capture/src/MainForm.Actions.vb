@@ -98,9 +98,9 @@ Partial Public Class MainForm
                 Case 2
                     AxltmmCaptureCtrl1.VideoWindowSizeMode = CType(2, ltmmSizeMode)
                 Case 3
-                    AxltmmCaptureCtrl1.VideoWindowSizeMode = CType(0, ltmmSizeMode)
+                    AxltmmCaptureCtrl1.VideoWindowSizeMode = ltmmSizeMode.ltmmFit
                 Case 4
-                    AxltmmCaptureCtrl1.VideoWindowSizeMode = CType(1, ltmmSizeMode)
+                    AxltmmCaptureCtrl1.VideoWindowSizeMode = ltmmSizeMode.ltmmStretchToWindow
             End Select
             Me.Show()
             Me.TopMost = False
@@ -192,9 +192,9 @@ Partial Public Class MainForm
                 Case 2
                     AxltmmCaptureCtrl1.VideoWindowSizeMode = CType(2, ltmmSizeMode)
                 Case 3
-                    AxltmmCaptureCtrl1.VideoWindowSizeMode = CType(0, ltmmSizeMode)
+                    AxltmmCaptureCtrl1.VideoWindowSizeMode = ltmmSizeMode.ltmmFit
                 Case 4
-                    AxltmmCaptureCtrl1.VideoWindowSizeMode = CType(1, ltmmSizeMode)
+                    AxltmmCaptureCtrl1.VideoWindowSizeMode = ltmmSizeMode.ltmmStretchToWindow
             End Select
             AxltmmCaptureCtrl1.Show()
 
@@ -254,8 +254,8 @@ Partial Public Class MainForm
 
                 ' Capture runs only long enough to grab one still, which is saved as format 2 at
                 ' the SnapshotQual quality.
-                AxltmmCaptureCtrl1.StartCapture(6)
-                AxltmmCaptureCtrl1.SaveStillBitmap(strPath, 2, QuaSave, 0, -1)
+                AxltmmCaptureCtrl1.StartCapture(ltmmCapture_Mode_Still)
+                AxltmmCaptureCtrl1.SaveStillBitmap(strPath, ltmmCapture_StillFormat_JPEG444, QuaSave, 0, -1)
                 AxltmmCaptureCtrl1.StopCapture()
                 g_Recording = False
                 ' The snapshot controls stay disabled until modetimer2 fires after 500 ms.
@@ -286,14 +286,14 @@ Partial Public Class MainForm
             End If
             ' BMP is saved as format 0 with no quality, and JPEG as format 2 at quality 90.
             If SaveFileDialog1.FilterIndex = 2 Then
-                stillFormat = 0
+                stillFormat = ltmmCapture_StillFormat_BMP
                 JpegQuality = 0
             Else
-                stillFormat = 2
+                stillFormat = ltmmCapture_StillFormat_JPEG444
                 JpegQuality = 90
             End If
 
-            AxltmmCaptureCtrl1.StartCapture(6)
+            AxltmmCaptureCtrl1.StartCapture(ltmmCapture_Mode_Still)
             AxltmmCaptureCtrl1.SaveStillBitmap(SaveFileDialog1.FileName, stillFormat, JpegQuality, 0, 5000)
             AxltmmCaptureCtrl1.StopCapture()
             g_Recording = False

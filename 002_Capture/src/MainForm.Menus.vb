@@ -488,7 +488,7 @@ Partial Public Class MainForm
 
         Dim g_img As Image
 
-        AxltmmCaptureCtrl1.StartCapture(6)
+        AxltmmCaptureCtrl1.StartCapture(ltmmCapture_Mode_Still)
 
 
         ' The handler is armed only after StartCapture, so an error from StartCapture itself is
@@ -541,14 +541,14 @@ ERROR_HANDLER:
             ' FilterIndex is 1-based. 2 is BMP (format 0, quality ignored), and anything else is
             ' JPEG at quality 90.
             If SaveFileDialog1.FilterIndex = 2 Then
-                stillFormat = 0
+                stillFormat = ltmmCapture_StillFormat_BMP
                 savequality = 0
             Else
-                stillFormat = 2
+                stillFormat = ltmmCapture_StillFormat_JPEG444
                 savequality = 90
             End If
 
-            AxltmmCaptureCtrl1.StartCapture(6)
+            AxltmmCaptureCtrl1.StartCapture(ltmmCapture_Mode_Still)
 
             AxltmmCaptureCtrl1.SaveStillBitmap(SaveFileDialog1.FileName, stillFormat, savequality, 0, 5000)
             AxltmmCaptureCtrl1.StopCapture()
@@ -689,10 +689,10 @@ ERROR_HANDLER:
 
             TALDANEXModule.strKeypath12 = "C:\Temp"
 
-            AxltmmCaptureCtrl1.StartCapture(6)
+            AxltmmCaptureCtrl1.StartCapture(ltmmCapture_Mode_Still)
             ' This saves with format 0, which is BMP, the same code the still-image save uses for
             ' bitmaps.
-            AxltmmCaptureCtrl1.SaveStillBitmap(TALDANEXModule.strKeypath12 & "\\" & TALDANEXModule.szFileName1, 0, 2, 0, -1)
+            AxltmmCaptureCtrl1.SaveStillBitmap(TALDANEXModule.strKeypath12 & "\\" & TALDANEXModule.szFileName1, ltmmCapture_StillFormat_BMP, 2, 0, -1)
             AxltmmCaptureCtrl1.StopCapture()
             TALDANEXModule.g_Recording = False
 

@@ -168,7 +168,7 @@ Partial Public Class MainForm
 
                     ClipIndex = False
 
-                    AxltmmCaptureCtrl1.StartCapture(6)
+                    AxltmmCaptureCtrl1.StartCapture(ltmmCapture_Mode_Still)
                     pic = AxltmmCaptureCtrl1.GetStillPicture(1000)
                     AxltmmCaptureCtrl1.StopCapture()
 
@@ -588,7 +588,7 @@ Partial Public Class MainForm
             ToolStripMenuItem3.CheckState = CheckState.Unchecked
             StretchToWindowSToolStripMenuItem.CheckState = CheckState.Unchecked
 
-            AxltmmCaptureCtrl1.VideoWindowSizeMode = CType(0, LTMMLib.ltmmSizeMode)
+            AxltmmCaptureCtrl1.VideoWindowSizeMode = LTMMLib.ltmmSizeMode.ltmmFit
             g_DisplayMode = 3
         ElseIf WindowRatio = 4 Then
             ToolStripMenuItem2.CheckState = CheckState.Unchecked
@@ -596,7 +596,7 @@ Partial Public Class MainForm
             ToolStripMenuItem3.CheckState = CheckState.Unchecked
             FitToWindowTToolStripMenuItem.CheckState = CheckState.Unchecked
 
-            AxltmmCaptureCtrl1.VideoWindowSizeMode = CType(1, LTMMLib.ltmmSizeMode)
+            AxltmmCaptureCtrl1.VideoWindowSizeMode = LTMMLib.ltmmSizeMode.ltmmStretchToWindow
             g_DisplayMode = 4
         End If
 

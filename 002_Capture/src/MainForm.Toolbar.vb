@@ -214,8 +214,8 @@ Partial Public Class MainForm
             End If
 
             ' Capture is started only long enough to grab one still, then stopped again.
-            AxltmmCaptureCtrl1.StartCapture(6)
-            AxltmmCaptureCtrl1.SaveStillBitmap(FileName, 2, nQuality, 0, -1)
+            AxltmmCaptureCtrl1.StartCapture(ltmmCapture_Mode_Still)
+            AxltmmCaptureCtrl1.SaveStillBitmap(FileName, ltmmCapture_StillFormat_JPEG444, nQuality, 0, -1)
             AxltmmCaptureCtrl1.StopCapture()
             TALDANEXModule.g_Recording = False
             QuickSaveDisable()
@@ -250,14 +250,14 @@ Partial Public Class MainForm
             ' 0. The JPEG entry saves with format 2 and quality 90, the same format code the quick
             ' snapshot uses.
             If Me.SaveFileDialog1.FilterIndex = 2 Then
-                iFormat = 0
+                iFormat = ltmmCapture_StillFormat_BMP
                 iQuality = 0
             Else
-                iFormat = 2
+                iFormat = ltmmCapture_StillFormat_JPEG444
                 iQuality = 90
             End If
 
-            AxltmmCaptureCtrl1.StartCapture(6)
+            AxltmmCaptureCtrl1.StartCapture(ltmmCapture_Mode_Still)
             AxltmmCaptureCtrl1.SaveStillBitmap(Me.SaveFileDialog1.FileName, iFormat, iQuality, 0, 5000)
             AxltmmCaptureCtrl1.StopCapture()
             TALDANEXModule.g_Recording = False
