@@ -74,7 +74,6 @@ Partial Public Class MainForm
             RadPanel1.Hide()
             MenuStrip1.Hide()
             StatusStrip1.Hide()
-            Dim width As Integer = 0
             Dim screen As System.Windows.Forms.Screen = System.Windows.Forms.Screen.FromControl(Me)
             FormBorderStyle = FormBorderStyle.None
             g_PrimaryWidth = screen.Bounds.Width
@@ -155,7 +154,6 @@ Partial Public Class MainForm
 
         If g_FullMode Then
 
-            Dim width As Integer = 0
             Dim screen As System.Windows.Forms.Screen = System.Windows.Forms.Screen.FromControl(Me)
             g_PrimaryHeight = screen.Bounds.Height
             g_PrimaryWidth = screen.Bounds.Width
@@ -221,8 +219,6 @@ Partial Public Class MainForm
     Sub QuickSaveFunc()
         Dim TimeGet As SYSTEMTIME = Nothing
         GetLocalTime(TimeGet)
-        Dim strFileName As System.DateTime
-        strFileName = Date.Now
         ' QuicksaveKey is set by RecordAVI, so once recording has started no quick snapshots are
         ' taken.
         If QuicksaveKey = True Then
@@ -319,8 +315,6 @@ Partial Public Class MainForm
         GetLocalTime(TimeGe)
         Dim iResults, k As Integer
         Dim strDeviceName As String
-        Dim tmp_time As System.DateTime
-        tmp_time = Date.Now
         ' This is set even when a recording is already in progress, and the rest of the method
         ' then does nothing.
         QuicksaveKey = True

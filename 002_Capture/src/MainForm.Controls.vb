@@ -117,7 +117,6 @@ Partial Public Class MainForm
         ' The same text goes to the label on this form and to the one on MiniControl, so both show
         ' the same time.
         Dim myString As String = Timehour.ToString("00") & " : " & Timemin.ToString("00") & " : " & Timesec.ToString("00")
-        Dim fullString As String = Timehour.ToString("00") & ":" & Timemin.ToString("00") & ":" & Timesec.ToString("00")
 
         lbStatusStrip.Text = myString
         MiniControl.lbStatusStrip.Text = myString

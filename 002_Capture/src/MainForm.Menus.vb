@@ -17,7 +17,6 @@ Partial Public Class MainForm
 
 
     Private Sub StartupFunction()
-        Dim registryKey As RegistryKey
         Dim UnlockSupport As New UnlockSupport
         Dim DoRegApp() As String = {}
 
@@ -169,7 +168,6 @@ Partial Public Class MainForm
         Dim DvcCount As Integer
         DvcCount = AxltmmCaptureCtrl1.AudioDevices.Count
 
-        Dim Nullval As String
         Dim AdeviceString As String
         Dim VdeviceString As String
         Dim a As Integer
@@ -210,7 +208,6 @@ Partial Public Class MainForm
 
         Dim VIDindex As Integer
         Dim PIDindex As Integer
-        Dim b As Integer
 
         If videoCount > 0 Then
             For a = 0 To videoCount - 1
@@ -249,7 +246,6 @@ Partial Public Class MainForm
 
         Dim DvcString As String
         Dim VIDstring As String
-        Dim PIDstring As String
         Dim VIDindex As Integer
         Dim PIDindex As Integer
 
@@ -259,7 +255,6 @@ Partial Public Class MainForm
         Dim aseq As Integer
 
         Dim usb As Integer
-        Dim Security As Integer
 
         ' AxltmmCheck's list is read before this tick's Refresh, so each tick sees the device list
         ' as it stood after the previous match. Refresh is only called when the camera is found.
@@ -435,7 +430,6 @@ Partial Public Class MainForm
     Public Sub BuildCompressorMenu()
 
         Dim audiocomp As Integer
-        Dim videocomp As Integer
         Dim compname As String
         Dim compfriendly As String
         Dim Adeviceint As Integer = 0
@@ -447,8 +441,8 @@ Partial Public Class MainForm
 
             For Adeviceint = 0 To (audiocomp - 1)
 
-                compname = CType(AxltmmCaptureCtrl1.AudioCompressors.Item(Adeviceint), LTMMLib.IltmmCompressor).Name
-                compfriendly = CType(AxltmmCaptureCtrl1.AudioCompressors.Item(Adeviceint), LTMMLib.IltmmCompressor).FriendlyName
+                compname = AxltmmCaptureCtrl1.AudioCompressors.Item(Adeviceint).Name
+                compfriendly = AxltmmCaptureCtrl1.AudioCompressors.Item(Adeviceint).FriendlyName
 
 
                 ' Compressors are found by exact moniker. If one is absent, its index keeps its
@@ -580,7 +574,6 @@ ERROR_HANDLER:
         AutoCap.ShowDialog()
 
         Dim caro As Boolean
-        Dim targetr As DateTime
         Dim sysTime As SYSTEMTIME
         Dim FileName As String
 
@@ -591,7 +584,6 @@ ERROR_HANDLER:
 
             caro = False
             TALDANEXModule.GetLocalTime(sysTime)
-            targetr = DateTime.Now()
             QuicksaveKey = True
 
             Time = 0
@@ -763,7 +755,6 @@ ERROR_HANDLER:
 
             Dim pd As New System.Drawing.Printing.PrintDocument
 
-            pd = New System.Drawing.Printing.PrintDocument
 
 
             ' pd_PrintPage is attached here and not through Handles, so only documents built by

@@ -45,9 +45,9 @@ Partial Public Class MainForm
             RbStop1.Enabled = False
 
             strGUID = "@device:sw:{E526D606-22E7-494C-B81E-AC0A94BFE603}\{E2B7DB25-38C5-11D5-91F6-00104BDB8FF9}"
-            nFilterID = CType(AxltmmCaptureCtrl1.VideoProcessors, LTMMLib.IltmmProcessors).Find(strGUID)
+            nFilterID = AxltmmCaptureCtrl1.VideoProcessors.Find(strGUID)
             ' The processor is inserted at position 0, so it is first in the selected chain.
-            CType(AxltmmCaptureCtrl1.SelectedVideoProcessors, LTMMLib.IltmmProcessors).Add(CType(AxltmmCaptureCtrl1.VideoProcessors, LTMMLib.IltmmProcessors).Item(nFilterID), 0)
+            AxltmmCaptureCtrl1.SelectedVideoProcessors.Add(AxltmmCaptureCtrl1.VideoProcessors.Item(nFilterID), 0)
             ' GetSubObject returns the processor just selected, used here through the crop
             ' interface.
             LMVCropFilter = AxltmmCaptureCtrl1.GetSubObject(ltmmPlay_Object_SelVideoProcessor)
@@ -110,7 +110,7 @@ Partial Public Class MainForm
             RbStop1.Enabled = False
 
             ' RemoveAll clears every selected video processor, not only the crop.
-            CType(AxltmmCaptureCtrl1.SelectedVideoProcessors, LTMMLib.IltmmProcessors).RemoveAll()
+            AxltmmCaptureCtrl1.SelectedVideoProcessors.RemoveAll()
             Me.PoToolStripMenuItem.Checked = False
             Me.ToolStripMenuItem3.Checked = True
             CropFilterindex = False
@@ -179,12 +179,10 @@ Partial Public Class MainForm
 
     Private Sub RbeSnap_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RbeSnap.Click
 
-        Dim tCurStartTime As Date
         Dim stLocalTime As TALDANEXModule.SYSTEMTIME
         Dim cLocalTime As String
 
         TALDANEXModule.GetLocalTime(stLocalTime)
-        tCurStartTime = Date.Now
 
         ' The panel sits 175 pixels left of the video's right edge and 15 below its top.
         PanelQuick.Left = Me.AxltmmCaptureCtrl1.Right - 175
@@ -200,11 +198,9 @@ Partial Public Class MainForm
 
         Try
 
-            Dim extension As String
-            extension = ".jpg"
             ' The name is a four-digit year and two-digit month, day, hour, minute and second, 14
             ' digits plus ".jpg". Two snapshots within one second get the same name.
-            cLocalTime = stLocalTime.wYear.ToString("0000") & stLocalTime.wMonth.ToString("00") & stLocalTime.wDay.ToString("00") + stLocalTime.wHour.ToString("00") + stLocalTime.wMinute.ToString("00") + stLocalTime.wSecond.ToString("00") + extension
+            cLocalTime = stLocalTime.wYear.ToString("0000") & stLocalTime.wMonth.ToString("00") & stLocalTime.wDay.ToString("00") + stLocalTime.wHour.ToString("00") + stLocalTime.wMinute.ToString("00") + stLocalTime.wSecond.ToString("00") + ".jpg"
             FileName = TALDANEXModule.strKeypath & "\\" & cLocalTime
 
             ' The snapshot folder is created on demand because the configured path may not exist
@@ -335,12 +331,10 @@ Partial Public Class MainForm
             Me.lbFramerate.ForeColor = Color.RoyalBlue
             MiniControl.lbFramerate.ForeColor = Color.RoyalBlue
             Dim sTime As String
-            Dim sTime2 As String
             ' Example: Timehour 1, Timemin 5, Timesec 9 give "01 : 05 : 09".
-            sTime2 = Timehour.ToString("00") + " : " + Timemin.ToString("00") + " : " + Timesec.ToString("00")
-            sTime = Timehour.ToString("00") + ":" + Timemin.ToString("00") + ":" + Timesec.ToString("00")
-            Me.lbStatusStrip.Text = (sTime2)
-            MiniControl.lbStatusStrip.Text = (sTime2)
+            sTime = Timehour.ToString("00") + " : " + Timemin.ToString("00") + " : " + Timesec.ToString("00")
+            Me.lbStatusStrip.Text = (sTime)
+            MiniControl.lbStatusStrip.Text = (sTime)
             Me.lbStatusStrip.ForeColor = Color.Blue
             MiniControl.lbStatusStrip.ForeColor = Color.Blue
         Else
@@ -412,10 +406,6 @@ Partial Public Class MainForm
             Me.AxltmmCaptureCtrl1.UseFrameRate = True
             Me.AxltmmCaptureCtrl1.FrameRate = 30
         End If
-        Try
-        Catch ex As Exception
-
-        End Try
 
         g_Recording = False
         Me.AxltmmCaptureCtrl1.Show()
@@ -434,7 +424,7 @@ Partial Public Class MainForm
     Private Sub USBTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles USBTimer.Tick
         USBTimer.Enabled = False
         Dim Count As Integer
-        Count = CType(Me.AxltmmCaptureCtrl1.VideoCaptureSizes, LTMMLib.IltmmCaptureSizes).Count
+        Count = Me.AxltmmCaptureCtrl1.VideoCaptureSizes.Count
         If Count < 2 Then
             Me.AxltmmCaptureCtrl1.Hide()
             If MessageBox.Show("USB 통신에 이상이 있습니다. USB 연결 후 프로그램을 실행해주세요. (USB 1.1은 지원하지 않습니다. USB 2.0으로 연결해주세요.)", "UF-10 Error", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.OK Then

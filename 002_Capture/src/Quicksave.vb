@@ -1,5 +1,4 @@
 Public Class Quicksave
-    Dim Mainrecord As New MainForm
     Public FakeQual As Integer
     Public FakeQuickPath As String
 
