@@ -21,9 +21,9 @@ Public Class MControl
     Public Delegate Sub SetTextMicroCallback(ByVal i As String, ByVal TextColor As Boolean)
     Public Delegate Sub SetTextModeCallback(ByVal i As String, ByVal TextColor As Boolean)
 
-    Public Sub New(ByRef tmp As MainForm)
+    Public Sub New(ByRef parentForm As MainForm)
         InitializeComponent()
-        myParentForm = tmp
+        myParentForm = parentForm
     End Sub
 
     Public Sub MainControlShowFull()

@@ -310,9 +310,9 @@ Partial Public Class MainForm
 
     Sub RecordAVI()
 
-        Dim TimeGe As SYSTEMTIME = Nothing
+        Dim TimeGet As SYSTEMTIME = Nothing
         Dim SourceFocus = False
-        GetLocalTime(TimeGe)
+        GetLocalTime(TimeGet)
         Dim iResults, k As Integer
         Dim strDeviceName As String
         ' This is set even when a recording is already in progress, and the rest of the method
@@ -325,7 +325,7 @@ Partial Public Class MainForm
 
             Dim FileName As String = ""
             ' The file name has month through second but no year, and gets a "UF10_" prefix.
-            FileName = "" + TimeGe.wMonth.ToString("00") + TimeGe.wDay.ToString("00") + TimeGe.wHour.ToString("00") + TimeGe.wMinute.ToString("00") + TimeGe.wSecond.ToString("00")
+            FileName = "" + TimeGet.wMonth.ToString("00") + TimeGet.wDay.ToString("00") + TimeGet.wHour.ToString("00") + TimeGet.wMinute.ToString("00") + TimeGet.wSecond.ToString("00")
 
             g_Recording = True
             AxltmmCaptureCtrl1.TargetFile = strFolderPath + "\UF10_" + FileName + ".avi"

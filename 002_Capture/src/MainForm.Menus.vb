@@ -254,16 +254,16 @@ Partial Public Class MainForm
 
         Dim aseq As Integer
 
-        Dim usb As Integer
+        Dim videoCount As Integer
 
         ' AxltmmCheck's list is read before this tick's Refresh, so each tick sees the device list
         ' as it stood after the previous match. Refresh is only called when the camera is found.
-        usb = AxltmmCheck.VideoDevices.Count
+        videoCount = AxltmmCheck.VideoDevices.Count
 
         If OSIndex = True Then
 
-            If usb > 0 Then
-                For aseq = 0 To usb - 1
+            If videoCount > 0 Then
+                For aseq = 0 To videoCount - 1
                     DvcString = (AxltmmCheck.VideoDevices.Item(aseq).FriendlyName)
 
                     If DvcString = "Quavilor Digital Presenter" Then
@@ -277,8 +277,8 @@ Partial Public Class MainForm
                 Next
             End If
         Else
-            If usb > 0 Then
-                For aseq = 0 To usb - 1
+            If videoCount > 0 Then
+                For aseq = 0 To videoCount - 1
 
                     VIDstring = (AxltmmCheck.VideoDevices.Item(aseq).Name)
 

@@ -7,9 +7,9 @@ Public Class Recording
     Public FakeFolderPath As String, FakeAudio As Boolean, FakeQuality As Integer
     Public FakeTimeLimit As String, FakeFrameRate As Integer, FakeHideOSD As Boolean
 
-    Public Sub New(ByVal tmp As MainForm)
+    Public Sub New(ByVal parentForm As MainForm)
         InitializeComponent()
-        myParentForm = tmp
+        myParentForm = parentForm
     End Sub
 
     Private Sub Recording_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

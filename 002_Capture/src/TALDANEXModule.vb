@@ -147,9 +147,9 @@ Module TALDANEXModule
     ''' Writes the value 16 to driver register 58 with a count of 1.
     ''' </summary>
     Public Sub MJPEGHigh()
-        Dim higha As Integer
-        Dim check3 As Integer = 16
-        higha = etLib2_RegWrite(58, 1, check3)
+        Dim result As Integer
+        Dim value As Integer = 16
+        result = etLib2_RegWrite(58, 1, value)
     End Sub
 
 
